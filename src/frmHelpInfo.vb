@@ -1,0 +1,9 @@
+''' <summary>
+''' Shows read-only help text loaded from the form's resources.
+''' </summary>
+Friend Class frmHelpInfo
+
+  Private Sub btnClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClose.Click
+    Me.Close()
+  End Sub
+End Class
