@@ -546,6 +546,7 @@ Friend Class frmMain
     Private Sub btnInfo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnInfo.Click
         Dim frm As New frmRegistInfo
         Dim didialog As DialogResult = frm.ShowDialog()
+        frm.Dispose()
         frm = Nothing
     End Sub
 
@@ -597,7 +598,7 @@ Friend Class frmMain
     End Function
 
     Private Sub selsaTor_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles selsaTor.LinkClicked
-        frmRegistInfo.ObmeVel()
+        frmRegistInfo.GoUrl_Tec()
     End Sub
     ''' <summary>
     ''' Each source-type handler keeps the Start caption, the project-name box and the options group

@@ -852,6 +852,7 @@ Public Class frmToJava
 
             frm = New frmRegistInfo()
             rowResult = frm.ShowDialog()
+            frm.Dispose()
             frm = Nothing
         Catch ex As Exception
             MsgBox("※エラーが発生しました。" & vbCrLf & vbCrLf & ex.Message, _
