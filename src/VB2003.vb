@@ -1251,15 +1251,13 @@ Class VB2003
                 ' An unmatched ")" pops an empty Stack, which throws InvalidOperationException to
                 ' the caller.
                 lists.Pop()
-                ' The final argument is stored only when the inner text ends with ")"; otherwise
-                ' the text after the last top-level comma is lost. "Font(Arial, 9!)" yields just
-                ' "Arial", while a trailing "CType(128, Byte)" brings all five font arguments
-                ' back.
-                If count = strArray.Length - 1 Then
-                    arguments.Add(currentStr.Trim)
-                    currentStr = ""
-                End If
             ElseIf strArray(count) = "," AndAlso lists.Count = 0 Then
+                arguments.Add(currentStr.Trim)
+                currentStr = ""
+            End If
+            ' The text after the last top-level comma is the final argument, so "Font(Arial, 9!)"
+            ' yields "Arial" and "9!".
+            If count = strArray.Length - 1 Then
                 arguments.Add(currentStr.Trim)
                 currentStr = ""
             End If

@@ -1577,14 +1577,14 @@ Class VB2008
 
                         If objList(2).ToString.Contains("System.Drawing.FontStyle.Strikeout") Then
                             If (td.Length > 0) Then
-                                td &= ","
+                                td &= " "
                             End If
                             td &= "Line-Through"
                         End If
 
                         If objList(2).ToString.Contains("System.Drawing.FontStyle.Underline") Then
                             If (td.Length > 0) Then
-                                td &= ","
+                                td &= " "
                             End If
                             td &= "Underline"
                         End If
@@ -1702,14 +1702,14 @@ Class VB2008
 
                         If objList(2).ToString.Contains("System.Drawing.FontStyle.Strikeout") Then
                             If (td.Length > 0) Then
-                                td &= ","
+                                td &= " "
                             End If
                             td &= "Line-Through"
                         End If
 
                         If objList(2).ToString.Contains("System.Drawing.FontStyle.Underline") Then
                             If (td.Length > 0) Then
-                                td &= ","
+                                td &= " "
                             End If
                             td &= "Underline"
                         End If
@@ -1870,14 +1870,14 @@ Class VB2008
 
                         If objList(2).ToString.Contains("System.Drawing.FontStyle.Strikeout") Then
                             If (td.Length > 0) Then
-                                td &= ","
+                                td &= " "
                             End If
                             td &= "Line-Through"
                         End If
 
                         If objList(2).ToString.Contains("System.Drawing.FontStyle.Underline") Then
                             If (td.Length > 0) Then
-                                td &= ","
+                                td &= " "
                             End If
                             td &= "Underline"
                         End If

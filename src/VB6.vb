@@ -223,7 +223,7 @@ Friend Class VB6
             ' Start on the first property line. Passing "VB.Form" sends the form's Caption to the
             ' page title, and lineNo comes back on the form's closing End.
             lineNo += 1
-            If CreateControl(frmName, "VB.Form", lineNo) = False Then
+            If CreateControl("@Page", "VB.Form", lineNo) = False Then
                 Return False
             End If
 
@@ -353,8 +353,8 @@ Friend Class VB6
                         dr("Markup") = dr("Markup").ToString().Replace("{0}", "")
                         dr("Markup") = dr("Markup").ToString().Replace("{1}", Sty)
                     Else
-                        ' For controls, {1} is blanked when no Caption filled it, and then {2}
-                        ' takes the style.
+                        ' For controls, {1} is blanked when no Caption or Text filled it, and then
+                        ' {2} takes the style.
                         dr("Markup") = dr("Markup").ToString().Replace("{0}", "")
                         dr("Markup") = dr("Markup").ToString().Replace("{1}", "")
                         dr("Markup") = dr("Markup").ToString().Replace("{2}", Sty)
@@ -493,8 +493,8 @@ Friend Class VB6
                         OutputDr("Key") = strControl
                         OutputDr("Type") = "1"
                         OutputDr("Control") = "Button"
-                        ' {1} is filled only from a Caption line. {2} receives the style attribute
-                        ' in ConvertToAsp, where any unfilled slot is blanked.
+                        ' {1} is filled from a Caption or Text line. {2} receives the style
+                        ' attribute in ConvertToAsp, where any unfilled slot is blanked.
                         OutputDr("MarkUp") = "<asp:Button ID=""" + strControl + """ runat=""server"" Text=""{1}"" {2} />"
 
                         line += 1
@@ -563,10 +563,11 @@ Friend Class VB6
                         If CreateControl(name, className, line) = False Then
                             Return False
                         End If
-                    ElseIf strControl.Equals("HdrFont") Then
-                        'ヘッダーフォント情報
+                    Else
+                        'ヘッダーフォント情報など
                         line += 1
-                        ' A header font block is skipped with everything in it.
+                        ' Any other block, such as HdrFont or DataFormat, is skipped with everything
+                        ' in it.
                         If CreateControl("", "", line) = False Then
                             Return False
                         End If
@@ -574,7 +575,7 @@ Friend Class VB6
                     '''''''''''''''''''''''''''''''''''''''''''''''''''''
                 ElseIf strLine.Split("=")(0).Trim.Equals("BorderStyle") Then
                     '変換対象外
-                ElseIf strLine.Split("=")(0).Trim.Equals("Caption") Then
+                ElseIf strLine.Split("=")(0).Trim.Equals("Caption") OrElse strLine.Split("=")(0).Trim.Equals("Text") Then
                     'Form/Form Control にはCaption=がある
                     '必要に応じてNameを書き出し
                     '''''''''''''''''''''''''''''''''''''''''''''''''
@@ -598,8 +599,8 @@ Friend Class VB6
                     'Form/Form Control にもClientTop=があるので変換対象としない
                 ElseIf strLine.Split("=")(0).Trim.Equals("ClientWidth") Then
                     'Form/Form Control にもClientWidth=があるので変換対象としない
-                ElseIf strLine.Split("=")(0).Trim.Equals("ForeColor") Then
-                    '前景色
+                ElseIf strLine.Split("=")(0).Trim.Equals("ForeColor") OrElse strLine.Split("=")(0).Trim.Equals("BackColor") Then
+                    '前景色・背景色
                     Dim strForeColor As String = ""
                     strControl = strLine.Split("=")(1).Trim
                     ' A colour is stored as &H00BBGGRR&, eleven characters. Only values whose high
@@ -611,7 +612,11 @@ Friend Class VB6
                             strForeColor += strControl.Substring(8, 2)
                             strForeColor += strControl.Substring(6, 2)
                             strForeColor += strControl.Substring(4, 2)
-                            hsForeColor.Add(name, strForeColor)
+                            If strLine.Split("=")(0).Trim.Equals("BackColor") Then
+                                hsBackColor.Add(name, strForeColor)
+                            Else
+                                hsForeColor.Add(name, strForeColor)
+                            End If
                         Else
                             Continue For
                         End If

@@ -24,6 +24,16 @@ Friend Module TestHelpers
         CallPrivate(frm, "OnLoad", EventArgs.Empty)
     End Sub
 
+    ''' <summary>A sample folder of tests/data, copied beside the tests.</summary>
+    Friend Function Sample(ByVal name As String) As String
+        Return IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "data", name)
+    End Function
+
+    ''' <summary>The text of a file the converters wrote in Shift_JIS.</summary>
+    Friend Function ReadShiftJis(ByVal path As String) As String
+        Return File.ReadAllText(path, Text.Encoding.GetEncoding("Shift_JIS"))
+    End Function
+
     ''' <summary>A new empty folder under the system's temporary folder.</summary>
     Friend Function NewFolder(ByVal name As String) As String
         Dim path As String = IO.Path.Combine(IO.Path.GetTempPath(), "ctest_" & Guid.NewGuid().ToString("N"), name)

@@ -1,0 +1,4 @@
+Partial Public Class XXXXX
+    Inherits System.Web.UI.Page
+
+End Class
