@@ -313,10 +313,11 @@ Friend Class VB2003toJava
             Next
 
             ' The final order is line by line, then column by column, which is the order the JSP
-            ' cells are written in.
+            ' cells are written in. Controls without a position are left out of the layout.
             DT2 = DT2_2.Clone
             DV = New DataView(DT2_2)
             DV.Sort = "PosTop2,PosLeft2"
+            DV.RowFilter = "PosTop2 IS NOT NULL AND PosLeft2 IS NOT NULL"
             For Each DRV In DV
                 DT2.ImportRow(DRV.Row)
             Next

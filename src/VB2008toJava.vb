@@ -298,8 +298,9 @@ Class VB2008toJava
             drDef = dtWork2.Clone()
             dtTemp = New DataView(dtWork2)
             ' Final order is row band, then column. ConvertToSource depends on this order for its
-            ' row breaks and colspans.
+            ' row breaks and colspans. Controls without a position are left out of the layout.
             dtTemp.Sort = "PosTop2,PosLeft2"
+            dtTemp.RowFilter = "PosTop2 IS NOT NULL AND PosLeft2 IS NOT NULL"
             For Each drv As DataRowView In dtTemp
                 drDef.ImportRow(drv.Row)
             Next

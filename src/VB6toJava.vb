@@ -231,11 +231,13 @@ Class VB6toJava
             Next
 
             ' The final order is row band, then column band. ConvertToSource walks WorkDT in this
-            ' order and opens a new tr each time PosTop2 changes.
+            ' order and opens a new tr each time PosTop2 changes. Rows without a position are
+            ' left out of the layout.
             tmpDt = dtVB6CenterLeft.Clone()
 
             dvVB6 = New DataView(dtVB6CenterLeft)
             dvVB6.Sort = "PosTop2,PosLeft2"
+            dvVB6.RowFilter = "PosTop2 IS NOT NULL AND PosLeft2 IS NOT NULL"
 
             '↓tmpDtを行と列の位置順に並べる
             For Each Rec1 In dvVB6
@@ -285,14 +287,14 @@ Class VB6toJava
 
         If strNP.Length <> 0 Then
             GetCtrlType = "Link"
+        ElseIf strCT.EndsWith("RadioButton") Then
+            GetCtrlType = "RadioButton"
         ElseIf strCT.EndsWith("Button") Then
             GetCtrlType = "Button"
         ElseIf strCT.EndsWith("Label") Then
             GetCtrlType = "Label"
         ElseIf strCT.EndsWith("TextBox") Then
             GetCtrlType = "TextBox"
-        ElseIf strCT.EndsWith("RadioButton") Then
-            GetCtrlType = "RadioButton"
         ElseIf strCT.EndsWith("CheckBox") Then
             GetCtrlType = "CheckBox"
 
@@ -1376,7 +1378,7 @@ Class VB6toJava
 
                     ' A Font block is read as part of the same control. Its EndProperty ends only
                     ' the nested call, and its Name and Size lines fall into the ignored branches.
-                    ' HdrFont is skipped anonymously.
+                    ' Any other block, such as HdrFont or DataFormat, is skipped anonymously.
                     If topLevel.Equals("Font") Then
 
                         line = line + 1
@@ -1386,7 +1388,7 @@ Class VB6toJava
                             Return False
                         End If
 
-                    ElseIf topLevel.Equals("HdrFont") Then
+                    Else
 
                         line = line + 1
                         If CreateControl("", "", line, defDt) Then

@@ -12,9 +12,12 @@ Public Class Form1
 
     Friend WithEvents lblTitle As System.Windows.Forms.Label
     Friend WithEvents btnOk As System.Windows.Forms.Button
+    Friend WithEvents Timer1 As System.Windows.Forms.Timer
     <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
         Me.lblTitle = New System.Windows.Forms.Label
+        Me.components = New System.ComponentModel.Container
         Me.btnOk = New System.Windows.Forms.Button
+        Me.Timer1 = New System.Windows.Forms.Timer(Me.components)
         Me.SuspendLayout()
         '
         'lblTitle

@@ -1,5 +1,5 @@
 VERSION 5.00
-Begin VB.Form Form1
+Begin VB.Form Form1 
    BackColor       =   &H00C0FFFF&
    Caption         =   "Žó•t"
    ClientHeight    =   3000
@@ -36,6 +36,14 @@ Begin VB.Form Form1
       Text            =   "1000"
       Top             =   840
       Width           =   1815
+   End
+   Begin VB.OptionButton optCash 
+      Caption         =   "Œ»‹à"
+      Height          =   255
+      Left            =   2400
+      TabIndex        =   2
+      Top             =   840
+      Width           =   1215
    End
    Begin VB.CommandButton cmdOk 
       Caption         =   "OK"
