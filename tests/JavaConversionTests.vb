@@ -7,9 +7,13 @@ Imports ConvertTool_For_ASPNET
 ''' </summary>
 Public Class JavaConversionTests
 
-    ''' <summary>Converts the folder and returns the JavaSource folder it wrote.</summary>
-    Friend Shared Function ConvertToJava(ByVal inputDir As String, ByVal pick As Func(Of frmToJava, RadioButton), _
-                                         Optional ByVal unknownToLabel As Boolean = False) As String
+    ''' <summary>
+    ''' Converts the folder and returns the JavaSource folder it wrote. A workbook is read with 使う
+    ''' chosen, as 実行 reads it.
+    ''' </summary>
+    Private Shared Function ConvertToJava(ByVal inputDir As String, ByVal pick As Func(Of frmToJava, RadioButton), _
+                                          Optional ByVal unknownToLabel As Boolean = False, _
+                                          Optional ByVal workbook As String = "") As String
         Dim main As frmMain = ConvertTool_For_ASPNET.My.MyProject.Forms.frmMain
         main.rbSrcJava.Checked = True
         main.blnOutputEnd = False
@@ -20,6 +24,8 @@ Public Class JavaConversionTests
         frm.txtDirInputBase.Text = inputDir
         frm.txtDirOutputBase.Text = outputDir
         frm.txtNewPackageName.Text = "jp.sample."
+        frm.rbSrcUse.Checked = workbook <> ""
+        frm.txtConvertNameExcelFile.Text = workbook
         Assert.True(CallPrivate(frm, "convertNameExcelFile"))
         Assert.True(CallPrivate(frm, "ConvertDir", inputDir, outputDir))
         Return Path.Combine(outputDir, "JavaSource")
@@ -88,5 +94,16 @@ Public Class JavaConversionTests
 
         Assert.Contains(FirstCell & "text property=""lblName""", page)
         Assert.DoesNotContain("ToolTip1", page)
+    End Sub
+
+    <Fact>
+    Public Sub WorkbookRenamesSubIdClassAndControls()
+        Dim javaSource As String = ConvertToJava(Sample("vb2008"), Function(f) f.rbSrcVB2008toJava, workbook:=Sample("names.xlsx"))
+
+        Dim page As String = File.ReadAllText(Path.Combine(javaSource, "pages", "ORD", "order1.jsp"))
+        Assert.Contains("<td><html:text property=""customerName"" style=""width:120px;"" /></td>", page)
+        Dim form As String = File.ReadAllText(Path.Combine(javaSource, "jp", "sample", "ORD", "ActionForm", "ORDER1_AcForm.java"))
+        Assert.Contains("package jp.sample.ORD.ActionForm;", form)
+        Assert.Contains("private String customerName;", form)
     End Sub
 End Class
