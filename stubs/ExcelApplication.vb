@@ -51,7 +51,7 @@ Public Class ExcelWorkbooks
                         Next
                         sheet.Rows.Add(cells)
                     End While
-                    book.Sheets.List.Add(sheet)
+                    book.Sheets.Items.Add(sheet)
                 Loop While reader.NextResult()
             End Using
         End Using
@@ -74,11 +74,11 @@ Public Class ExcelWorkbook
 End Class
 
 Public Class ExcelSheets
-    Friend ReadOnly List As New List(Of ExcelWorksheet)
+    Friend ReadOnly Items As New List(Of ExcelWorksheet)
 
     Public ReadOnly Property Count() As Integer
         Get
-            Return List.Count
+            Return Items.Count
         End Get
     End Property
 
@@ -86,9 +86,9 @@ Public Class ExcelSheets
     Default Public ReadOnly Property Item(ByVal index As Object) As ExcelWorksheet
         Get
             If TypeOf index Is String Then
-                Return List.Find(Function(sheet) sheet.Name = CStr(index))
+                Return Items.Find(Function(sheet) sheet.Name = CStr(index))
             End If
-            Return List(CInt(index) - 1)
+            Return Items(CInt(index) - 1)
         End Get
     End Property
 End Class
