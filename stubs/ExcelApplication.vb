@@ -10,14 +10,7 @@ Imports ExcelDataReader
 ''' </summary>
 <ProgId("Excel.Application")>
 Public Class ExcelApplication
-    Private ReadOnly _Workbooks As New ExcelWorkbooks(Me)
-
-    Public ReadOnly Property Workbooks() As ExcelWorkbooks
-        Get
-            Return _Workbooks
-        End Get
-    End Property
-
+    Public ReadOnly Property Workbooks() As New ExcelWorkbooks(Me)
     Public Property ActiveWorkbook() As ExcelWorkbook
     Public Property DisplayAlerts() As Boolean = True
     Public Property Visible() As Boolean
@@ -61,13 +54,7 @@ Public Class ExcelWorkbooks
 End Class
 
 Public Class ExcelWorkbook
-    Private ReadOnly _Sheets As New ExcelSheets
-
-    Public ReadOnly Property Sheets() As ExcelSheets
-        Get
-            Return _Sheets
-        End Get
-    End Property
+    Public ReadOnly Property Sheets() As New ExcelSheets
 
     Public Sub Close()
     End Sub
