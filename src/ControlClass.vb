@@ -148,6 +148,7 @@ Friend Class ControlClass
         ' Links the child back to this node before it is stored.
         SubCtrlValue.ParrentKey = Me
         SubCtrlElems.Add(KeyAndValue)
+        Return True
     End Function
 
     ''' <summary>
@@ -472,14 +473,18 @@ Friend Class ControlClass
         ' This keeps a self-closed tag from also getting an end tag.
         Select Case _SaveControl
 
-            ' The form closing tag does not depend on content.
             Case SaveControl.htmlForm
-                sb.Append("</form>")
-                sb.Append(vbNewLine)
-            ' The div closing tag does not depend on content.
+                If Me.innerText.Length > 0 OrElse _
+                     SubCtrlElems.Count > 0 Then
+                    sb.Append("</form>")
+                    sb.Append(vbNewLine)
+                End If
             Case SaveControl.htmlDiv
-                sb.Append("</div>")
-                sb.Append(vbNewLine)
+                If Me.innerText.Length > 0 OrElse _
+                     SubCtrlElems.Count > 0 Then
+                    sb.Append("</div>")
+                    sb.Append(vbNewLine)
+                End If
             Case SaveControl.aspButton
                 If Me.innerText.Length > 0 OrElse _
                      SubCtrlElems.Count > 0 Then
@@ -512,6 +517,12 @@ Friend Class ControlClass
                     sb.Append("</asp:GridView>")
                     sb.Append(vbNewLine)
                 End If
+            Case SaveControl.aspCheckBox
+                If Me.innerText.Length > 0 OrElse _
+                     SubCtrlElems.Count > 0 Then
+                    sb.Append("</asp:CheckBox>")
+                    sb.Append(vbNewLine)
+                End If
             Case SaveControl.aspLinkLabel
                 If Me.innerText.Length > 0 OrElse _
                      SubCtrlElems.Count > 0 Then
@@ -522,6 +533,12 @@ Friend Class ControlClass
                 If Me.innerText.Length > 0 OrElse _
                      SubCtrlElems.Count > 0 Then
                     sb.Append("</asp:ListBox>")
+                    sb.Append(vbNewLine)
+                End If
+            Case SaveControl.aspRadioButton
+                If Me.innerText.Length > 0 OrElse _
+                     SubCtrlElems.Count > 0 Then
+                    sb.Append("</asp:RadioButton>")
                     sb.Append(vbNewLine)
                 End If
             Case SaveControl.aspListItem

@@ -176,7 +176,8 @@ Friend MustInherit Class ConvertBaseClass
            Not wCol.ColumnName.Equals("TabFlag") Then
 
           ' Fields follow the work table's column order, which must match the header order above.
-          workCsvStream = workCsvStream + strCsvColSplit & wRow.Item(wCol)
+          ' Each is quoted, with its own quotes doubled, so a comma or line break stays inside it.
+          workCsvStream = workCsvStream + strCsvColSplit & """" & ValStr(wRow.Item(wCol)).Replace("""", """""") & """"
           strCsvColSplit = ","
         End If
       Next wCol

@@ -152,10 +152,8 @@ Class VB2003
                 If dataRow1.Item(0).ToString().Contains("Inherits") Then
                     ' クラス宣言行に達すると後続の行にも宣言があるため直近のクラス宣言を取得する
                     Dim tmpIndex2 As Integer
-                    ' The scan does not stop at its first hit. The nearest Class line above fills
-                    ' the Inherits placeholder, which is then used up, while className keeps being
-                    ' overwritten up to the topmost Class line, and that last value names the
-                    ' code-behind class.
+                    ' The scan stops at its first hit, so the nearest Class line above names both
+                    ' the Inherits placeholder and the code-behind class.
                     For tmpIndex2 = tempIndex - 1 To 0 Step -1
                         dataRowTemp = tempTable1.Rows(tmpIndex2)
                         If dataRowTemp.Item(0).ToString().Contains("Class ") Then
@@ -168,6 +166,7 @@ Class VB2003
                             ' Type "0".
                             pageRow = formTable.Select("Key = '@Page' and Type = '0'")(0)
                             pageRow("MarkUp") = pageRow("MarkUp").ToString().Replace("{0}", className)
+                            Exit For
                         End If
                     Next
                     Exit For
@@ -999,8 +998,14 @@ Class VB2003
                 ' 取得した引数内容
                 For count = 0 To colorArray.Count - 1
 
-                    colorArray2 = GetArguments(colorArray.Item(count))
-                    strColor = strColor & GetColorElementBy2Char(colorArray2.Item(0))
+                    ' Casts are peeled down to the number inside: CType(CType(255, Byte), Integer)
+                    ' and CType(255, Byte) give 255, and a plain 255 is taken as it is.
+                    Dim colorElement As String = colorArray.Item(count)
+                    Do While colorElement.Contains("(")
+                        colorArray2 = GetArguments(colorElement)
+                        colorElement = colorArray2.Item(0)
+                    Loop
+                    strColor = strColor & GetColorElementBy2Char(colorElement)
 
                 Next
             ElseIf strValue.Contains("System.Drawing.SystemColors") Then

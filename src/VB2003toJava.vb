@@ -103,14 +103,15 @@ Friend Class VB2003toJava
                         ConvertToWorkTable = True
                         Exit Function
                     End If
-                    ' The loop does not stop at a match, so the topmost line above containing
-                    ' "Class " wins. The class name is that line's last space-separated word.
+                    ' The loop stops at the nearest line above containing "Class ". The class
+                    ' name is that line's last space-separated word.
                     For j = i - 1 To 0 Step -1
                         Dim DR1 As DataRow = DT1.Rows(j)
                         If DR1(0).ToString.Contains("Class ") Then
                             ar1 = DR1(0).ToString.Split(New Char() {" "c})
                             strClassName = ar1(ar1.Length - 1)
                             isFormClass = True
+                            Exit For
                         End If
                     Next
                     Exit For

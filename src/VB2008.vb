@@ -193,7 +193,7 @@ Class VB2008
                 insDr("MarkUp") = insDr("MarkUp").ToString.Replace("{0}", className)
             Else
                 ' For a non-partial class, the search starts at the first line containing
-                ' "Inherits" and looks upward for a line containing "Class ".
+                ' "Inherits" and looks upward for the nearest line containing "Class ".
                 For i As Integer = 0 To sourceDt.Rows.Count - 1
                     dr = sourceDt.Rows(i)
                     If dr(0).ToString.Contains("Inherits") Then
@@ -206,6 +206,7 @@ Class VB2008
                                 Dim insDr As DataRow
                                 insDr = outDt.Select("Key = '@Page' and Type = '0'")(0)
                                 insDr("MarkUp") = insDr("MarkUp").ToString.Replace("{0}", className)
+                                Exit For
                             End If
                         Next
                         ' Only the first "Inherits" line is used.
@@ -558,14 +559,15 @@ Class VB2008
         Catch ex As Exception
             ' Every exception in this method shows a message box and returns False.
             MsgBox(ex.Message, MsgBoxStyle.Exclamation)
-
+            Return False
+        Finally
+            ' Runs on every way out, a helper's False included, so no stream stays open.
             If sw IsNot Nothing Then
                 sw.Close()
             End If
             If sr IsNot Nothing Then
                 sr.Close()
             End If
-            Return False
         End Try
 
     End Function
@@ -1786,7 +1788,7 @@ Class VB2008
                                 Return False
                             End If
 
-                            If (propertyType = 1) AndAlso (SetProperties(strKey, strName, strValue) = False) Then
+                            If (propertyType = 1) AndAlso (SetProperties(ctlKey, propertyName, propertyValue) = False) Then
                                 Return False
                             End If
                         End If

@@ -119,6 +119,7 @@ Class VB2008toJava
                                 lst = strData.Split(" "c)
                                 strClassName = lst(lst.Length - 1)
                                 isFormClass = True
+                                Exit For
                             End If
                         Next
                         Exit For
@@ -1102,7 +1103,7 @@ Class VB2008toJava
             strWork &= mkStrJspProperty("value", dr("Value"))
             strWork &= ">"
             strWork &= dr("Value")
-            strWork &= "</html:checkbox>"
+            strWork &= "</" & strStrutsHtmlCustomTag & ":checkbox>"
         ElseIf dr("CtrlTyAF") = "RadioButton" Then
             strStyle &= mkStrJspStyleProperty("width", dr("Width").ToString.Trim, "px", "Number")
             strWork &= "<" & strStrutsHtmlCustomTag & ":radio"
@@ -1112,7 +1113,7 @@ Class VB2008toJava
             strWork &= mkStrJspProperty("value", dr("Value"))
             strWork &= ">"
             strWork &= dr("Value")
-            strWork &= "</html:radio>"
+            strWork &= "</" & strStrutsHtmlCustomTag & ":radio>"
         ElseIf dr("CtrlTyAF") = "Label2" Then
             strStyle &= mkStrJspStyleProperty("width", dr("Width").ToString.Trim, "px", "Number")
             strWork &= "<" & strStrutsHtmlCustomTag & ":text"

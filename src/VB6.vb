@@ -64,7 +64,7 @@ Friend Class VB6
     Public Overrides Function ConvertToAsp(ByRef inputFilePath As String, ByRef outputFilePath As String, _
                                   ByVal codeFileName As String, ByVal projectName As String, _
                                   ByVal inputFileEncode As System.Text.Encoding) As Boolean
-        ' Declared outside Try so the Catch block can close whichever stream is open.
+        ' Declared outside Try so the Finally block can close whichever stream is open.
         Dim srFileName As StreamReader = Nothing
         Dim swFileName As StreamWriter = Nothing
         Try
@@ -397,15 +397,16 @@ Friend Class VB6
             srFileName.Close()
             Return True
         Catch ex As Exception
-            ' Any failure closes whichever streams are open and returns False; files already
-            ' written are left in place.
+            ' Any failure returns False; files already written are left in place.
+            Return False
+        Finally
+            ' Closes whichever streams are open on every way out, early returns included.
             If swFileName IsNot Nothing Then
                 swFileName.Close()
             End If
             If srFileName IsNot Nothing Then
                 srFileName.Close()
             End If
-            Return False
         End Try
 
     End Function
@@ -584,10 +585,10 @@ Friend Class VB6
                         ' page title, while a control Caption fills the {1} text slot of the
                         ' control's own row.
                         Dim dr As DataRow = _OutputDt.Select("Key = '@Page'")(1)
-                        dr("Markup") = dr("Markup").ToString().Replace("{0}", strLine.Split("=")(1).Trim.Replace("""", ""))
+                        dr("Markup") = dr("Markup").ToString().Replace("{0}", strLine.Substring(strLine.IndexOf("=") + 1).Trim.Replace("""", ""))
                     Else
                         Dim dr As DataRow = _OutputDt.Select("Key = '" + name + "'")(0)
-                        dr("Markup") = dr("Markup").ToString().Replace("{1}", strLine.Split("=")(1).Trim.Replace("""", ""))
+                        dr("Markup") = dr("Markup").ToString().Replace("{1}", strLine.Substring(strLine.IndexOf("=") + 1).Trim.Replace("""", ""))
                     End If
                     '''''''''''''''''''''''''''''''''''''''''''''''''
                 ElseIf strLine.Split("=")(0).Trim.Equals("ClientHeight") Then

@@ -386,7 +386,7 @@ Class VB6toJava
         Dim strCN As String = dr("CtrlName")
 
         GetConvertCtrlName = strCN
-        If strCT.EndsWith(".RecordSelector") Then
+        If strCT.EndsWith("RecordSelector") Then
             GetConvertCtrlName = "PRecSelector"
         Else
             '対象行の取得
@@ -1089,7 +1089,7 @@ Class VB6toJava
             TmpStr = TmpStr & mkStrJspProperty("value", dr("Value"), "String")
             TmpStr = TmpStr & ">"
             TmpStr = TmpStr & dr("Value")
-            TmpStr = TmpStr & "</html:checkbox>"
+            TmpStr = TmpStr & "</" & Common.strStrutsHtmlCustomTag & ":checkbox>"
         ElseIf dr("CtrlTyAF") = "RadioButton" Then
             str2 = str2 & mkStrJspStyleProperty("width", dr("Width").ToString.Trim, "px", "Number")
 
@@ -1100,7 +1100,7 @@ Class VB6toJava
             TmpStr = TmpStr & mkStrJspProperty("value", dr("Value"), "String")
             TmpStr = TmpStr & ">"
             TmpStr = TmpStr & dr("Value")
-            TmpStr = TmpStr & "</html:radio>"
+            TmpStr = TmpStr & "</" & Common.strStrutsHtmlCustomTag & ":radio>"
         ElseIf dr("CtrlTyAF") = "Label2" Then
             str2 = str2 & mkStrJspStyleProperty("width", dr("Width").ToString.Trim, "px", "Number")
             TmpStr = TmpStr & "<" & Common.strStrutsHtmlCustomTag & ":text"
@@ -1408,7 +1408,7 @@ Class VB6toJava
                     Else
                         'コントロールのキャプションを取得
                         dr = defDt.Select("CtrlName = '" & ctrlName & "'")(0)
-                        dr.Item("Value") = tmpStr.Split("="c)(1).Trim.Replace("""", "")
+                        dr.Item("Value") = tmpStr.Substring(tmpStr.IndexOf("=") + 1).Trim.Replace("""", "")
                     End If
                 ElseIf tmpStr.Split("="c)(0).Trim.Equals("ClientHeight") Then
 

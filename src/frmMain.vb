@@ -345,15 +345,16 @@ Friend Class frmMain
         End If
 
         ' 出力先が入力先の部分文字列を含まないかのチェック
-        Dim strOutputDir As String = Me.txtDirOutputBase.Text
-        Dim strInputDir As String = Me.txtDirInputBase.Text
-        ' Both paths end in "\" before the substring test, so siblings are not confused.
-        ' "C:\src2\" does not contain "C:\src\", but "C:\src2" would contain "C:\src".
-        If Not (strOutputDir.EndsWith("\")) Then
-            strOutputDir = strOutputDir + "\"
+        ' Both paths are made absolute and upper case, since folder names ignore case, and end in
+        ' the separator before the substring test, so siblings are not confused.
+        ' "C:\SRC2\" does not contain "C:\SRC\", but "C:\SRC2" would contain "C:\SRC".
+        Dim strOutputDir As String = System.IO.Path.GetFullPath(Me.txtDirOutputBase.Text).ToUpper
+        Dim strInputDir As String = System.IO.Path.GetFullPath(Me.txtDirInputBase.Text).ToUpper
+        If Not (strOutputDir.EndsWith(System.IO.Path.DirectorySeparatorChar)) Then
+            strOutputDir = strOutputDir + System.IO.Path.DirectorySeparatorChar
         End If
-        If Not (strInputDir.EndsWith("\")) Then
-            strInputDir = strInputDir + "\"
+        If Not (strInputDir.EndsWith(System.IO.Path.DirectorySeparatorChar)) Then
+            strInputDir = strInputDir + System.IO.Path.DirectorySeparatorChar
         End If
         ' The shorter path is looked for inside the longer one. Paths of equal length fall to the
         ' Else branch, which rejects identical paths.
@@ -454,7 +455,6 @@ Friend Class frmMain
             Dim oldSystemName As String = ""
             Dim fs As System.IO.FileStream = Nothing
             Dim objConvert As ConvertBaseClass = Nothing
-            fs = New System.IO.FileStream(InputFile, System.IO.FileMode.Open, System.IO.FileAccess.Read)
             Dim strFullpath As String = ""
             Dim strFilename As String = ""
             strFullpath = System.IO.Path.GetFullPath(InputFile)
@@ -503,7 +503,8 @@ Friend Class frmMain
             End If
 
             ' The whole file is read into memory so its encoding can be found. A zero-length file
-            ' gives an empty array.
+            ' gives an empty array. It is opened only now, so a skipped file is never left open.
+            fs = New System.IO.FileStream(InputFile, System.IO.FileMode.Open, System.IO.FileAccess.Read)
             Dim lngFileSize As Long = fs.Length
             Dim byteTemp() As Byte = New Byte(lngFileSize - 1) {}
             fs.Read(byteTemp, 0, byteTemp.Length)

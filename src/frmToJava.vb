@@ -392,7 +392,6 @@ Public Class frmToJava
 
             Dim rowByte() As Byte
             Dim rowFileNameNoExtension As String = ""
-            Dim rowFileStream As New FileStream(InputFile, FileMode.Open, FileAccess.Read)
             rowObj = Nothing
 
             Dim rowFileNext As String
@@ -487,7 +486,9 @@ Public Class frmToJava
             End If
 
             ' The whole file is read into memory so the encoding can be determined before
-            ' conversion. A zero-length file gives ReDim(-1), which is an empty array.
+            ' conversion. A zero-length file gives ReDim(-1), which is an empty array. It is
+            ' opened only now, so a skipped file is never left open.
+            Dim rowFileStream As New FileStream(InputFile, FileMode.Open, FileAccess.Read)
             ReDim rowByte(rowFileStream.Length - 1)
             rowFileStream.Read(rowByte, 0, rowByte.Length)
             rowEncode = Common.GetCode(rowByte)
@@ -499,6 +500,7 @@ Public Class frmToJava
 
             If chkExcelIn.Checked Then
                 If Not rowObj.ExcelToWorkTable(InputFile) Then Return False
+                rowBlnFormat = True
             Else
                 ' rowBlnFormat is passed in as False, and the later steps run only if the
                 ' converter sets it to True.
@@ -754,15 +756,16 @@ Public Class frmToJava
         Dim rowOutputDir As String
         Dim rowInputDir As String
 
-        rowOutputDir = Me.txtDirOutputBase.Text
-        rowInputDir = Me.txtDirInputBase.Text
+        ' Both paths are made absolute and upper case, since folder names ignore case.
+        rowOutputDir = Path.GetFullPath(Me.txtDirOutputBase.Text).ToUpper
+        rowInputDir = Path.GetFullPath(Me.txtDirInputBase.Text).ToUpper
 
-        ' The trailing backslash stops "C:\src" from matching a sibling such as "C:\src2\". The
-        ' shorter path is then searched for inside the longer one. Input "C:\a\" with output
-        ' "C:\a\b\" is rejected, and so is the reverse. Paths of equal length fall to the second
-        ' test, which catches the same folder typed with and without a final backslash.
-        If Not rowOutputDir.EndsWith("\") Then rowOutputDir = rowOutputDir + "\"
-        If Not rowInputDir.EndsWith("\") Then rowInputDir = rowInputDir + "\"
+        ' The trailing separator stops "C:\SRC" from matching a sibling such as "C:\SRC2\". The
+        ' shorter path is then searched for inside the longer one. Input "C:\A\" with output
+        ' "C:\A\B\" is rejected, and so is the reverse. Paths of equal length fall to the second
+        ' test, which catches the same folder typed with and without a final separator.
+        If Not rowOutputDir.EndsWith(Path.DirectorySeparatorChar) Then rowOutputDir = rowOutputDir + Path.DirectorySeparatorChar
+        If Not rowInputDir.EndsWith(Path.DirectorySeparatorChar) Then rowInputDir = rowInputDir + Path.DirectorySeparatorChar
 
         If rowInputDir.Length < rowOutputDir.Length Then
             If rowOutputDir.Contains(rowInputDir) Then

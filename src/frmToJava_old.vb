@@ -185,7 +185,6 @@ Public Class frmToJava_old
             Dim bytes() As Byte
             Dim VB2005codeName As String = ""
 
-            Dim fs As New System.IO.FileStream(InputFile, IO.FileMode.Open, IO.FileAccess.Read)
             Dim objConvert As ConvertBaseClass
 
             objConvert = Nothing
@@ -248,7 +247,9 @@ Public Class frmToJava_old
 
 
             ' The whole file is read only to detect its encoding. An empty file gives ReDim
-            ' bytes(-1), which is a zero-length array.
+            ' bytes(-1), which is a zero-length array. It is opened only now, so a skipped file
+            ' is never left open.
+            Dim fs As New System.IO.FileStream(InputFile, IO.FileMode.Open, IO.FileAccess.Read)
             ReDim bytes(fs.Length - 1)
             fs.Read(bytes, 0, bytes.Length)
             Dim fxCode As System.Text.Encoding = GetCode(bytes)         '文字コードの種類を調べる
@@ -265,6 +266,7 @@ Public Class frmToJava_old
                 If objConvert.ExcelToWorkTable(InputFile) = False Then
                     Return False
                 End If
+                blnNeedConvert = True
             Else
                 If objConvert.ConvertToWorkTable( _
                     InputFile, OutputFile, VB2005codeName, txtConvertNameExcelFile.Text, fxCode, blnNeedConvert) = False Then
@@ -272,8 +274,8 @@ Public Class frmToJava_old
                 End If
             End If
 
-            ' If blnNeedConvert is still False after the work-table step, no source is produced
-            ' and the file counts as success.
+            ' A workbook read in is always converted. If blnNeedConvert is still False after the
+            ' work-table step, no source is produced and the file counts as success.
             If blnNeedConvert = False Then
                 Return True
             End If

@@ -68,4 +68,44 @@ Public Class AspNetConversionTests
 
         Assert.Single(Directory.GetFiles(out, "*.aspx"))
     End Sub
+    <Fact>
+    Public Sub FormWithoutControlsGetsASelfClosedDiv()
+        Dim inputDir As String = NewFolder("in")
+        File.WriteAllText(Path.Combine(inputDir, "Empty.Designer.vb"), _
+            "Partial Class Empty" & vbCrLf & "    Inherits System.Windows.Forms.Form" & vbCrLf & _
+            "    Private Sub InitializeComponent()" & vbCrLf & "        Me.Name = ""Empty""" & vbCrLf & _
+            "    End Sub" & vbCrLf & "End Class" & vbCrLf)
+
+        Dim page As String = ReadShiftJis(Path.Combine(Convert(inputDir, Function(f) f.rbSrcVB2008), "Empty.aspx"))
+
+        Assert.Contains("<div style=""Position:absolute;""/>" & vbNewLine & "</form>", page)
+    End Sub
+
+    <Fact>
+    Public Sub FailedConversionLeavesNoFileOpen()
+        Dim inputDir As String = NewFolder("in")
+        File.WriteAllText(Path.Combine(inputDir, "Bad.Designer.vb"), _
+            "Partial Class Bad" & vbCrLf & "    Inherits System.Windows.Forms.Form" & vbCrLf & _
+            "    Private Sub InitializeComponent()" & vbCrLf & "        Me.txtName = New System.Windows.Forms.TextBox" & vbCrLf & _
+            "        Me.txtName.Size = 120" & vbCrLf & "    End Sub" & vbCrLf & _
+            "    Friend WithEvents txtName As System.Windows.Forms.TextBox" & vbCrLf & "End Class" & vbCrLf)
+        Dim frm As New frmMain
+        frm.rbSrcVB2008.Checked = True
+        Dim outputDir As String = NewFolder("out")
+
+        Assert.False(CallPrivate(frm, "ConvertDir", inputDir, outputDir))
+
+        Assert.DoesNotContain(OpenFiles(), Function(openFile) openFile.StartsWith(inputDir) OrElse openFile.StartsWith(outputDir))
+    End Sub
+
+    <Fact>
+    Public Sub OutputFolderInsideTheInputFolderIsRefusedWhateverItsCase()
+        Dim inputDir As String = NewFolder("src")
+        Dim frm As New frmMain
+        frm.txtDirInputBase.Text = inputDir
+        frm.txtDirOutputBase.Text = Path.Combine(Path.GetDirectoryName(inputDir), "SRC", "out")
+        frm.txtNewProjectName.Text = "WebApp"
+
+        Assert.Equal(1, AnswerMessageBoxes(Sub() Assert.False(CallPrivate(frm, "ExecCheck"))))
+    End Sub
 End Class

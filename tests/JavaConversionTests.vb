@@ -106,4 +106,21 @@ Public Class JavaConversionTests
         Assert.Contains("package jp.sample.ORD.ActionForm;", form)
         Assert.Contains("private String customerName;", form)
     End Sub
+    <Fact>
+    Public Sub RelativeInputFolderInsideTheOutputFolderIsRefused()
+        Dim root As String = NewFolder("work")
+        Directory.CreateDirectory(Path.Combine(root, "in"))
+        Dim saved As String = Directory.GetCurrentDirectory()
+        Directory.SetCurrentDirectory(root)
+        Try
+            Dim frm As New frmToJava
+            frm.txtDirInputBase.Text = "in"
+            frm.txtDirOutputBase.Text = root
+            frm.txtNewPackageName.Text = "jp.sample"
+
+            Assert.Equal(1, AnswerMessageBoxes(Sub() Assert.False(CallPrivate(frm, "ExecCheck"))))
+        Finally
+            Directory.SetCurrentDirectory(saved)
+        End Try
+    End Sub
 End Class

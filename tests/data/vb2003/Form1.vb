@@ -1,3 +1,4 @@
+' Sample form Class for the tests
 Public Class Form1
     Inherits System.Windows.Forms.Form
 
