@@ -62,6 +62,7 @@ Friend Module TestHelpers
         End Using
         Return answered
     End Function
+
     Private Declare Ansi Function readlink Lib "libc" (ByVal path As String, ByVal buffer() As Byte, ByVal size As IntPtr) As IntPtr
 
     ''' <summary>The paths of the files this process holds open, read from /proc/self/fd.</summary>
