@@ -18,7 +18,7 @@ Friend Class frmMain
     Private Sub frmMain_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         End
     End Sub
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' MakeTransparent with no argument makes the colour of the bitmap's lower-left pixel
         ' transparent.
         DirectCast(PictureBox1.Image, Bitmap).MakeTransparent()
@@ -69,7 +69,7 @@ Friend Class frmMain
             chkOutputUnknownToLabel.Checked = False
         End If
     End Sub
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOpenDialogInputDir.Click
+    Private Sub btnOpenDialogInputDir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOpenDialogInputDir.Click
         Try
             ' Only an existing folder is used as the starting point; otherwise the dialog opens at
             ' its default root.
@@ -85,7 +85,7 @@ Friend Class frmMain
             MsgBox("エラーが発生しました。" + vbCrLf + vbCrLf + ex.Message, MsgBoxStyle.Critical, Me.Text)
         End Try
     End Sub
-    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOpenDialogOutputDir.Click
+    Private Sub btnOpenDialogOutputDir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOpenDialogOutputDir.Click
         Try
             If System.IO.Directory.Exists(Me.txtDirOutputBase.Text) Then
                 Me.FolderBrowserDialog2.SelectedPath = Me.txtDirOutputBase.Text
@@ -101,7 +101,7 @@ Friend Class frmMain
     End Sub
     Private Sub btnStart_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnStart.Click
         Try
-            ' When maximized, the position and size are saved as empty strings. Form1_Load skips
+            ' When maximized, the position and size are saved as empty strings. frmMain_Load skips
             ' empty values, so the normal bounds stay at the designer defaults, and only
             ' WindowState brings back the maximized state.
             If Me.WindowState = FormWindowState.Maximized Then
@@ -191,103 +191,103 @@ Friend Class frmMain
         End Try
 
     End Sub
-    Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEnd.Click
+    Private Sub btnEnd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEnd.Click
         Me.Close()
     End Sub
-    Private Sub TextBox4_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtNewProjectName.MouseHover
+    Private Sub txtNewProjectName_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtNewProjectName.MouseHover
         Me.Label4.Text = "出力されたソースファイルを追加するプロジェクトを指定します。"
     End Sub
-    Private Sub TextBox4_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtNewProjectName.MouseLeave
+    Private Sub txtNewProjectName_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtNewProjectName.MouseLeave
         Me.Label4.Text = ""
     End Sub
-    Private Sub GroupBox1_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles gbSrcType.MouseHover
+    Private Sub gbSrcType_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles gbSrcType.MouseHover
         Me.Label4.Text = "変換対象となるソースの種類を指定します。"
     End Sub
-    Private Sub GroupBox1_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles gbSrcType.MouseLeave
+    Private Sub gbSrcType_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles gbSrcType.MouseLeave
         Me.Label4.Text = ""
     End Sub
 
     ' 変換元ディレクトリ
-    Private Sub TextBox1_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtDirInputBase.MouseHover
+    Private Sub txtDirInputBase_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtDirInputBase.MouseHover
         Me.Label4.Text = "変換するソースファイルを含むディレクトリを指定します。"
     End Sub
-    Private Sub TextBox1_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtDirInputBase.MouseLeave
+    Private Sub txtDirInputBase_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtDirInputBase.MouseLeave
         Me.Label4.Text = ""
     End Sub
     ' 変換先ディレクトリ
-    Private Sub TextBox2_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtDirOutputBase.MouseHover
+    Private Sub txtDirOutputBase_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtDirOutputBase.MouseHover
         Me.Label4.Text = "変換したソースファイルを出力するディレクトリを指定します。"
     End Sub
-    Private Sub TextBox2_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtDirOutputBase.MouseLeave
+    Private Sub txtDirOutputBase_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtDirOutputBase.MouseLeave
         Me.Label4.Text = ""
     End Sub
 
-    Private Sub Button3_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnStart.MouseHover
+    Private Sub btnStart_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnStart.MouseHover
         If Me.rbSrcJava.Checked Then
             Me.Label4.Text = "Java変換画面に遷移します。"
         Else
             Me.Label4.Text = "変換処理を実行します"
         End If
     End Sub
-    Private Sub Button3_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnStart.MouseLeave
+    Private Sub btnStart_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnStart.MouseLeave
         Me.Label4.Text = ""
     End Sub
 
-    Private Sub Button4_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnEnd.MouseHover
+    Private Sub btnEnd_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnEnd.MouseHover
         Me.Label4.Text = "アプリケーションを終了します。"
     End Sub
-    Private Sub Button4_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnEnd.MouseLeave
+    Private Sub btnEnd_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnEnd.MouseLeave
         Me.Label4.Text = ""
     End Sub
 
     '------------------------------------------------------------------------------
-    Private Sub RadioButton1_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles rbSrcVB2008.MouseHover
+    Private Sub rbSrcVB2008_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles rbSrcVB2008.MouseHover
         Me.Label4.Text = ""
     End Sub
-    Private Sub RadioButton1_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles rbSrcVB2008.MouseLeave
-        Me.Label4.Text = ""
-    End Sub
-
-    Private Sub RadioButton2_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles rbSrcVB2005.MouseHover
-        Me.Label4.Text = ""
-    End Sub
-    Private Sub RadioButton2_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles rbSrcVB2005.MouseLeave
+    Private Sub rbSrcVB2008_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles rbSrcVB2008.MouseLeave
         Me.Label4.Text = ""
     End Sub
 
-    '------------------------------------------------------------------------------
-    Private Sub RadioButton3_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles rbSrcVB2003.MouseHover
+    Private Sub rbSrcVB2005_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles rbSrcVB2005.MouseHover
         Me.Label4.Text = ""
     End Sub
-    Private Sub RadioButton3_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles rbSrcVB2003.MouseLeave
-        Me.Label4.Text = ""
-    End Sub
-    '------------------------------------------------------------------------------
-    Private Sub RadioButton4_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles rbSrcVB6.MouseHover
-        Me.Label4.Text = ""
-    End Sub
-    Private Sub RadioButton4_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles rbSrcVB6.MouseLeave
+    Private Sub rbSrcVB2005_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles rbSrcVB2005.MouseLeave
         Me.Label4.Text = ""
     End Sub
 
     '------------------------------------------------------------------------------
-    Private Sub Button5_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnHelp.MouseHover
+    Private Sub rbSrcVB2003_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles rbSrcVB2003.MouseHover
+        Me.Label4.Text = ""
+    End Sub
+    Private Sub rbSrcVB2003_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles rbSrcVB2003.MouseLeave
+        Me.Label4.Text = ""
+    End Sub
+    '------------------------------------------------------------------------------
+    Private Sub rbSrcVB6_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles rbSrcVB6.MouseHover
+        Me.Label4.Text = ""
+    End Sub
+    Private Sub rbSrcVB6_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles rbSrcVB6.MouseLeave
+        Me.Label4.Text = ""
+    End Sub
+
+    '------------------------------------------------------------------------------
+    Private Sub btnHelp_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnHelp.MouseHover
         Me.Label4.Text = "ヘルプを表示します。"
     End Sub
-    Private Sub Button5_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnHelp.MouseLeave
+    Private Sub btnHelp_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnHelp.MouseLeave
         Me.Label4.Text = ""
     End Sub
 
-    Private Sub Button1_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnOpenDialogInputDir.MouseHover
+    Private Sub btnOpenDialogInputDir_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnOpenDialogInputDir.MouseHover
         Me.Label4.Text = "ディレクトリ指定ダイアログを開きます。"
     End Sub
-    Private Sub Button1_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnOpenDialogInputDir.MouseLeave
+    Private Sub btnOpenDialogInputDir_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnOpenDialogInputDir.MouseLeave
         Me.Label4.Text = ""
     End Sub
-    Private Sub Button2_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnOpenDialogOutputDir.MouseHover
+    Private Sub btnOpenDialogOutputDir_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnOpenDialogOutputDir.MouseHover
         Me.Label4.Text = "ディレクトリ指定ダイアログを開きます。"
     End Sub
-    Private Sub Button2_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnOpenDialogOutputDir.MouseLeave
+    Private Sub btnOpenDialogOutputDir_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnOpenDialogOutputDir.MouseLeave
         Me.Label4.Text = ""
     End Sub
 
@@ -546,7 +546,7 @@ Friend Class frmMain
     End Sub
     Private Sub btnInfo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnInfo.Click
         Dim frm As New frmRegistInfo
-        Dim didialog As DialogResult = frm.ShowDialog()
+        frm.ShowDialog()
         frm.Dispose()
         frm = Nothing
     End Sub
