@@ -113,7 +113,7 @@ Public Class frmToJava
         End Try
     End Sub
 
-    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOpenDialogInputDir.Click
+    Private Sub btnOpenDialogInputDir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOpenDialogInputDir.Click
         Try
             '現在入力されているパスをFolderBrowserDialog1の初期パスに設定
             If System.IO.Directory.Exists(txtDirInputBase.Text) Then
@@ -133,7 +133,7 @@ Public Class frmToJava
         End Try
     End Sub
 
-    Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOpenDialogOutputDir.Click
+    Private Sub btnOpenDialogOutputDir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOpenDialogOutputDir.Click
         Try
             '現在入力されているパスをFolderBrowserDialog2の初期パスに設定
             If System.IO.Directory.Exists(txtDirOutputBase.Text) Then
@@ -158,12 +158,12 @@ Public Class frmToJava
     ''' </summary>
     ''' <returns>処理結果</returns>
     Private Function convertNameExcelFile() As Boolean
-        Dim rowSelectedSheet As Object
+        Dim objSheet As Object
         Dim blnRetShtExistFromName As Boolean
         Dim blnRetShtExistToName As Boolean
         Dim drowParam As DataRow
         Dim i As Integer
-        Dim rowRet As Integer
+        Dim intSheetCount As Integer
 
         ' Both tables are rebuilt on every call, so a run without a mapping file works with empty
         ' tables rather than those left by an earlier run.
@@ -194,22 +194,22 @@ Public Class frmToJava
         Label4.Text = "名称変換Excelファイルを読み込んでいます..."
         Application.DoEvents()
         Dim excel As Object
-        Dim sEXCELbook As String
+        Dim strExcelFileName As String
         Dim xlbook As Object
-        sEXCELbook = txtConvertNameExcelFile.Text
+        strExcelFileName = txtConvertNameExcelFile.Text
         ' This is late-bound COM, which needs Option Strict Off and an installed Excel.
         excel = CreateObject("Excel.Application")
 
         ' The third argument opens the workbook read-only, so nothing is written back to the
         ' mapping file.
-        excel.Workbooks.Open(sEXCELbook, , True)
+        excel.Workbooks.Open(strExcelFileName, , True)
         xlbook = excel.ActiveWorkbook
 
-        rowRet = xlbook.Sheets.Count
+        intSheetCount = xlbook.Sheets.Count
         blnRetShtExistFromName = False
         blnRetShtExistToName = False
         ' Sheets are numbered from 1. The loop stops once both names have been seen.
-        For i = 1 To rowRet
+        For i = 1 To intSheetCount
             ' Sheet names come from the texts of lblSheet1 and lblSheet2, and column letters from
             ' the lblABC labels, all inside the hidden GroupBox3. Editing those designer texts
             ' changes which sheets and cells are read.
@@ -244,25 +244,25 @@ Public Class frmToJava
         blnRetShtExistFromName = False
         blnRetShtExistToName = False
 
-        rowSelectedSheet = xlbook.Sheets(lblSheet1.Text.Trim)
+        objSheet = xlbook.Sheets(lblSheet1.Text.Trim)
 
         ' Sheet one needs the headers 現名称, 新名称① and 新名称② on row 1 of its three columns, and the
         ' match is exact.
-        If (rowSelectedSheet.Range(lblABC1From.Text.Trim + CStr(1)).Value = "現名称" _
-            And rowSelectedSheet.Range(lblABC1ToSub.Text.Trim + CStr(1)).Value = "新名称①" _
-            And rowSelectedSheet.Range(lblABC1ToCls.Text.Trim + CStr(1)).Value = "新名称②") Then
+        If (objSheet.Range(lblABC1From.Text.Trim + CStr(1)).Value = "現名称" _
+            And objSheet.Range(lblABC1ToSub.Text.Trim + CStr(1)).Value = "新名称①" _
+            And objSheet.Range(lblABC1ToCls.Text.Trim + CStr(1)).Value = "新名称②") Then
             blnRetShtExistFromName = True
         End If
-        rowSelectedSheet = Nothing
+        objSheet = Nothing
 
-        rowSelectedSheet = xlbook.Sheets(lblSheet2.Text.Trim)
+        objSheet = xlbook.Sheets(lblSheet2.Text.Trim)
         ' Sheet two keeps its headers on row 2. StrConv to vbWide makes half-width and full-width
         ' katakana compare equal, so "現ｺﾝﾄﾛｰﾙ名" also matches.
-        If StrConv(rowSelectedSheet.range(lblABC2From.Text.Trim + CStr(2)).value, vbWide) = "現コントロール名" _
-            And StrConv(rowSelectedSheet.range(lblABC2To.Text.Trim + CStr(2)).value, vbWide) = "新コントロール名" Then
+        If StrConv(objSheet.range(lblABC2From.Text.Trim + CStr(2)).value, vbWide) = "現コントロール名" _
+            And StrConv(objSheet.range(lblABC2To.Text.Trim + CStr(2)).value, vbWide) = "新コントロール名" Then
             blnRetShtExistToName = True
         End If
-        rowSelectedSheet = Nothing
+        objSheet = Nothing
 
         If Not (blnRetShtExistFromName And blnRetShtExistToName) Then
             MsgBox("見出しは、指定した文字列にしてください", _
@@ -280,40 +280,40 @@ Public Class frmToJava
         Else
             '取込開始 ｻﾌﾞテーブル
             If Not lblSheet1.Text.Trim.Length = 0 Then
-                rowSelectedSheet = xlbook.Sheets(lblSheet1.Text.Trim)
+                objSheet = xlbook.Sheets(lblSheet1.Text.Trim)
 
                 i = 2
                 ' Data starts under the header on row 2 and stops at the first row whose Before
                 ' cell is blank, so a blank row in the middle ends the import. An empty cell reads
                 ' as Nothing, which Trim turns into "".
-                Do Until (Trim(rowSelectedSheet.Range(lblABC1From.Text.Trim + CStr(i)).Value) = "")
+                Do Until (Trim(objSheet.Range(lblABC1From.Text.Trim + CStr(i)).Value) = "")
                     drowParam = Common.exNameConvDT1.NewRow()
                     ' The row is added to the table before its fields are filled. The values set
                     ' afterwards still land in the table.
                     Common.exNameConvDT1.Rows.Add(drowParam)
-                    drowParam("Before") = rowSelectedSheet.Range(lblABC1From.Text.Trim + CStr(i)).Value
-                    drowParam("After1") = rowSelectedSheet.Range(lblABC1ToSub.Text.Trim + CStr(i)).Value
-                    drowParam("After2") = rowSelectedSheet.Range(lblABC1ToCls.Text.Trim + CStr(i)).Value
+                    drowParam("Before") = objSheet.Range(lblABC1From.Text.Trim + CStr(i)).Value
+                    drowParam("After1") = objSheet.Range(lblABC1ToSub.Text.Trim + CStr(i)).Value
+                    drowParam("After2") = objSheet.Range(lblABC1ToCls.Text.Trim + CStr(i)).Value
                     i += 1
                 Loop
-                rowSelectedSheet = Nothing
+                objSheet = Nothing
             End If
 
             If Not lblSheet2.Text.Trim.Length = 0 Then
-                rowSelectedSheet = xlbook.Sheets(lblSheet2.Text.Trim)
+                objSheet = xlbook.Sheets(lblSheet2.Text.Trim)
 
                 ' Rows start at 3 because this sheet's header is on row 2. Only After1 is filled,
                 ' and After2 stays DBNull.
                 i = 3
-                Do Until (Trim(rowSelectedSheet.Range(lblABC2From.Text.Trim + CStr(i)).Value) = "")
+                Do Until (Trim(objSheet.Range(lblABC2From.Text.Trim + CStr(i)).Value) = "")
                     drowParam = Common.exNameConvDT2.NewRow()
                     Common.exNameConvDT2.Rows.Add(drowParam)
-                    drowParam("Before") = rowSelectedSheet.Range(lblABC2From.Text.Trim + CStr(i)).Value
-                    drowParam("After1") = rowSelectedSheet.Range(lblABC2To.Text.Trim + CStr(i)).Value
+                    drowParam("Before") = objSheet.Range(lblABC2From.Text.Trim + CStr(i)).Value
+                    drowParam("After1") = objSheet.Range(lblABC2To.Text.Trim + CStr(i)).Value
                     i += 1
                 Loop
 
-                rowSelectedSheet = Nothing
+                objSheet = Nothing
             End If
         End If
         excel.DisplayAlerts = False
@@ -384,36 +384,36 @@ Public Class frmToJava
     ''' skipped files and False only on failure.
     ''' </summary>
     Private Function ConvertFile(ByVal InputFile As String, ByVal OutputFile As String) As Boolean
-        Dim rowObj As ConvertBaseClass
+        Dim objConvert As ConvertBaseClass
 
         Try
             'ｺﾝﾄﾛｰﾙの変換指示が出ている場合は中止
             If frmMain.blnOutputEnd = True Then Return True
 
-            Dim rowByte() As Byte
-            Dim rowFileNameNoExtension As String = ""
-            rowObj = Nothing
+            Dim bytes() As Byte
+            Dim strFileNameNoExtension As String = ""
+            objConvert = Nothing
 
-            Dim rowFileNext As String
-            Dim rowFileFullPath As String = ""
-            rowFileNext = ""
-            Dim rowEncode As Text.Encoding
-            Dim rowBlnFormat As Boolean = False
+            Dim strFileName As String
+            Dim strFullPath As String = ""
+            strFileName = ""
+            Dim encode As Text.Encoding
+            Dim blnNeedConvert As Boolean = False
 
-            rowFileFullPath = System.IO.Path.GetFullPath(InputFile)
-            rowFileNext = System.IO.Path.GetFileName(InputFile)
+            strFullPath = System.IO.Path.GetFullPath(InputFile)
+            strFileName = System.IO.Path.GetFileName(InputFile)
 
-            If chkExcelIn.Checked And rowFileNext.ToUpper.EndsWith(".XLS") Then
-                rowObj = New VB2003toJava
+            If chkExcelIn.Checked And strFileName.ToUpper.EndsWith(".XLS") Then
+                objConvert = New VB2003toJava
                 Common.strStrutsHtmlCustomTag = "html-tec"
 
             ElseIf frmMain.rbSrcVB2008.Checked Then
-                If rowFileNext.ToUpper.EndsWith(".DESIGNER.VB") Then
+                If strFileName.ToUpper.EndsWith(".DESIGNER.VB") Then
                     ' 12 is the length of ".Designer.vb", so "Form1.Designer.vb" (17 characters)
                     ' gives "Form1". The .vb and .frm branches below cut 3 and 4 characters the
                     ' same way.
-                    rowFileNameNoExtension = rowFileNext.Substring(0, rowFileNext.Length - 12)
-                    rowObj = New VB2008
+                    strFileNameNoExtension = strFileName.Substring(0, strFileName.Length - 12)
+                    objConvert = New VB2008
                 Else
                     ' Files of other types return True, so they are skipped without stopping the
                     ' directory walk.
@@ -422,33 +422,33 @@ Public Class frmToJava
 
 
             ElseIf frmMain.rbSrcVB2005.Checked Then
-                If rowFileNext.ToUpper.EndsWith(".DESIGNER.VB") Then
-                    rowFileNameNoExtension = rowFileNext.Substring(0, rowFileNext.Length - 12)
-                    rowObj = New VB2005
+                If strFileName.ToUpper.EndsWith(".DESIGNER.VB") Then
+                    strFileNameNoExtension = strFileName.Substring(0, strFileName.Length - 12)
+                    objConvert = New VB2005
                 Else
                     Return True
                 End If
 
             ElseIf frmMain.rbSrcVB2003.Checked Then
-                If rowFileNext.ToUpper.EndsWith(".VB") Then
-                    rowFileNameNoExtension = rowFileNext.Substring(0, rowFileNext.Length - 3)
-                    rowObj = New VB2003
+                If strFileName.ToUpper.EndsWith(".VB") Then
+                    strFileNameNoExtension = strFileName.Substring(0, strFileName.Length - 3)
+                    objConvert = New VB2003
                 Else
                     Return True
                 End If
 
             ElseIf frmMain.rbSrcVB6.Checked Then
-                If rowFileNext.ToUpper.EndsWith(".FRM") Then
-                    rowFileNameNoExtension = rowFileNext.Substring(0, rowFileNext.Length - 4)
-                    rowObj = New VB6
+                If strFileName.ToUpper.EndsWith(".FRM") Then
+                    strFileNameNoExtension = strFileName.Substring(0, strFileName.Length - 4)
+                    objConvert = New VB6
                 Else
                     Return True
                 End If
 
             ElseIf rbSrcVB2003toJava.Checked Then
-                If rowFileNext.ToUpper.EndsWith(".VB") Then
-                    rowFileNameNoExtension = rowFileNext.Substring(0, rowFileNext.Length - 3)
-                    rowObj = New VB2003toJava
+                If strFileName.ToUpper.EndsWith(".VB") Then
+                    strFileNameNoExtension = strFileName.Substring(0, strFileName.Length - 3)
+                    objConvert = New VB2003toJava
                     ' The tag prefix lives in Common and is shared, so each branch sets it for
                     ' every file. The Excel input branch uses "html-tec" instead.
                     Common.strStrutsHtmlCustomTag = "html"
@@ -457,27 +457,27 @@ Public Class frmToJava
                 End If
 
             ElseIf rbSrcVB2008toJava.Checked Then
-                If rowFileNext.ToUpper.EndsWith(".DESIGNER.VB") Then
-                    rowFileNameNoExtension = rowFileNext.Substring(0, rowFileNext.Length - 12)
-                    rowObj = New VB2008toJava
+                If strFileName.ToUpper.EndsWith(".DESIGNER.VB") Then
+                    strFileNameNoExtension = strFileName.Substring(0, strFileName.Length - 12)
+                    objConvert = New VB2008toJava
                     Common.strStrutsHtmlCustomTag = "html"
                 Else
                     Return True
                 End If
 
             ElseIf rbSrcVB2005toJava.Checked Then
-                If rowFileNext.ToUpper.EndsWith(".DESIGNER.VB") Then
-                    rowFileNameNoExtension = rowFileNext.Substring(0, rowFileNext.Length - 12)
-                    rowObj = New VB2005toJava
+                If strFileName.ToUpper.EndsWith(".DESIGNER.VB") Then
+                    strFileNameNoExtension = strFileName.Substring(0, strFileName.Length - 12)
+                    objConvert = New VB2005toJava
                     Common.strStrutsHtmlCustomTag = "html"
                 Else
                     Return True
                 End If
 
             ElseIf rbSrcVB6toJava.Checked Then
-                If rowFileNext.ToUpper.EndsWith(".FRM") Then
-                    rowFileNameNoExtension = rowFileNext.Substring(0, rowFileNext.Length - 4)
-                    rowObj = New VB6toJava
+                If strFileName.ToUpper.EndsWith(".FRM") Then
+                    strFileNameNoExtension = strFileName.Substring(0, strFileName.Length - 4)
+                    objConvert = New VB6toJava
                     Common.strStrutsHtmlCustomTag = "html"
                 Else
                     Return True
@@ -488,36 +488,36 @@ Public Class frmToJava
             ' The whole file is read into memory so the encoding can be determined before
             ' conversion. A zero-length file gives ReDim(-1), which is an empty array. It is
             ' opened only now, so a skipped file is never left open.
-            Dim rowFileStream As New FileStream(InputFile, FileMode.Open, FileAccess.Read)
-            ReDim rowByte(rowFileStream.Length - 1)
-            rowFileStream.Read(rowByte, 0, rowByte.Length)
-            rowEncode = Common.GetCode(rowByte)
-            rowFileStream.Close()
+            Dim fs As New FileStream(InputFile, FileMode.Open, FileAccess.Read)
+            ReDim bytes(fs.Length - 1)
+            fs.Read(bytes, 0, bytes.Length)
+            encode = Common.GetCode(bytes)
+            fs.Close()
 
             ' No branch matched, which means no source type is selected. Returning False aborts
             ' the whole ConvertDir walk.
-            If rowObj Is Nothing Then Return False
+            If objConvert Is Nothing Then Return False
 
             If chkExcelIn.Checked Then
-                If Not rowObj.ExcelToWorkTable(InputFile) Then Return False
-                rowBlnFormat = True
+                If Not objConvert.ExcelToWorkTable(InputFile) Then Return False
+                blnNeedConvert = True
             Else
-                ' rowBlnFormat is passed in as False, and the later steps run only if the
+                ' blnNeedConvert is passed in as False, and the later steps run only if the
                 ' converter sets it to True.
-                If Not rowObj.ConvertToWorkTable(InputFile, OutputFile, rowFileNameNoExtension, Me.txtConvertNameExcelFile.Text, rowEncode, rowBlnFormat) Then Return False
+                If Not objConvert.ConvertToWorkTable(InputFile, OutputFile, strFileNameNoExtension, Me.txtConvertNameExcelFile.Text, encode, blnNeedConvert) Then Return False
             End If
 
             ''ソースをデータテーブルに変換
-            If Not rowBlnFormat Then
+            If Not blnNeedConvert Then
                 Return True
             End If
             'ウィンドウフォームだった場合のみ以降の処理を行う
 
-            If chkExcelOut.Checked() AndAlso Not rowObj.WorkTableToExcel(OutputFile) Then
+            If chkExcelOut.Checked() AndAlso Not objConvert.WorkTableToExcel(OutputFile) Then
                 Return False
             End If
             ''データテーブルをSourceに変換
-            If Not rowObj.ConvertToSource() Then
+            If Not objConvert.ConvertToSource() Then
                 Return False
             End If
 
@@ -529,7 +529,7 @@ Public Class frmToJava
                 frmMain.blnOutputEnd = True
             End If
 
-            rowObj = Nothing
+            objConvert = Nothing
             Return True
 
         Catch ex As Exception
@@ -539,36 +539,36 @@ Public Class frmToJava
 
     Private Sub btnOpenDialogExcelFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOpenDialogExcelFile.Click
         Try
-            Dim rowOfd As New OpenFileDialog()
-            Dim rowdot As Integer
-            Dim rowCell As String
-            Dim rowcell2 As String
+            Dim ofd As New OpenFileDialog()
+            Dim intNameStart As Integer
+            Dim strPath As String
+            Dim strFileName As String
 
-            rowOfd.Filter = "すべてのファイル (*.*)|*.*|Excel ファイル (*.xls; *.xlsx)|*.xls;*.xlsx"
+            ofd.Filter = "すべてのファイル (*.*)|*.*|Excel ファイル (*.xls; *.xlsx)|*.xls;*.xlsx"
             ' FilterIndex is 1-based, so 2 preselects the Excel filter.
-            rowOfd.FilterIndex = 2
-            rowOfd.Title = "ｺﾝﾄﾛｰﾙ名変換Excelﾌｧｲﾙを指定してください"
+            ofd.FilterIndex = 2
+            ofd.Title = "ｺﾝﾄﾛｰﾙ名変換Excelﾌｧｲﾙを指定してください"
             If Me.txtConvertNameExcelFile.Text = "" Then
-                rowOfd.InitialDirectory = System.IO.Directory.GetCurrentDirectory()
+                ofd.InitialDirectory = System.IO.Directory.GetCurrentDirectory()
             Else
-                rowCell = Me.txtConvertNameExcelFile.Text
-                rowdot = 0
-                ' Finds the last backslash. For "C:\work\map.xls" rowdot is 8, giving folder
-                ' "C:\work" and name "map.xls". A path with no backslash leaves rowdot at 0, and
+                strPath = Me.txtConvertNameExcelFile.Text
+                intNameStart = 0
+                ' Finds the last backslash. For "C:\work\map.xls" intNameStart is 8, giving folder
+                ' "C:\work" and name "map.xls". A path with no backslash leaves intNameStart at 0, and
                 ' Substring(0, -1) then throws into the error message below.
-                For i As Integer = 0 To rowCell.Length - 1
-                    If rowCell.Substring(i, 1) = "\" Then
-                        rowdot = i + 1
+                For i As Integer = 0 To strPath.Length - 1
+                    If strPath.Substring(i, 1) = "\" Then
+                        intNameStart = i + 1
                     End If
                 Next
-                rowcell2 = rowCell.Substring(rowdot)
-                rowCell = rowCell.Substring(0, rowdot - 1)
-                rowOfd.InitialDirectory = rowCell
-                rowOfd.FileName = rowcell2
+                strFileName = strPath.Substring(intNameStart)
+                strPath = strPath.Substring(0, intNameStart - 1)
+                ofd.InitialDirectory = strPath
+                ofd.FileName = strFileName
             End If
 
-            If rowOfd.ShowDialog() = DialogResult.OK Then
-                Me.txtConvertNameExcelFile.Text = rowOfd.FileName
+            If ofd.ShowDialog() = DialogResult.OK Then
+                Me.txtConvertNameExcelFile.Text = ofd.FileName
             End If
         Catch ex As Exception
             MsgBox("エラーが発生しました。" & vbCrLf & vbCrLf & ex.Message, _
@@ -578,14 +578,14 @@ Public Class frmToJava
 
     Private Sub btnHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnHelp.Click
         Try
-            Dim rowHelpInfo As frmHelpInfo
+            Dim frm As frmHelpInfo
 
-            rowHelpInfo = New frmHelpInfo
+            frm = New frmHelpInfo
             ' Centres the window on the working area, and the Double result is rounded when
             ' assigned to Top. Show(Me) makes the window non-modal and owned by this form.
-            rowHelpInfo.Top = (SystemInformation.WorkingArea.Height - rowHelpInfo.Height) / 2
-            rowHelpInfo.Left = (SystemInformation.WorkingArea.Width - rowHelpInfo.Width) / 2
-            rowHelpInfo.Show(Me)
+            frm.Top = (SystemInformation.WorkingArea.Height - frm.Height) / 2
+            frm.Left = (SystemInformation.WorkingArea.Width - frm.Width) / 2
+            frm.Show(Me)
 
         Catch ex As Exception
             MsgBox("※エラーが発生しました。" & vbCrLf & vbCrLf & ex.Message, _
@@ -731,14 +731,14 @@ Public Class frmToJava
                    MsgBoxStyle.Question Or MsgBoxStyle.OkCancel Or MsgBoxStyle.DefaultButton2, Me.Text) Then
 
                 Try
-                    Dim declare1 As Uri
-                    Dim declare2 As Uri
-                    Dim StartupPath As String
+                    Dim uriCurrentDir As Uri
+                    Dim uriTemp As Uri
+                    Dim strCurrentDir As String
 
-                    StartupPath = Directory.GetCurrentDirectory & "\"
-                    declare1 = New Uri(StartupPath)
-                    declare2 = New Uri(declare1, Me.txtDirOutputBase.Text)
-                    Me.txtDirOutputBase.Text = declare2.LocalPath.Trim
+                    strCurrentDir = Directory.GetCurrentDirectory & "\"
+                    uriCurrentDir = New Uri(strCurrentDir)
+                    uriTemp = New Uri(uriCurrentDir, Me.txtDirOutputBase.Text)
+                    Me.txtDirOutputBase.Text = uriTemp.LocalPath.Trim
                 Catch ex As Exception
                     MsgBox("処理に失敗しました。", MsgBoxStyle.Exclamation Or MsgBoxStyle.OkOnly, Me.Text)
                     Me.btnStart.Focus()
@@ -753,22 +753,22 @@ Public Class frmToJava
 
 
         '他の指定が出力先に含まれていないか
-        Dim rowOutputDir As String
-        Dim rowInputDir As String
+        Dim strOutputDir As String
+        Dim strInputDir As String
 
         ' Both paths are made absolute and upper case, since folder names ignore case.
-        rowOutputDir = Path.GetFullPath(Me.txtDirOutputBase.Text).ToUpper
-        rowInputDir = Path.GetFullPath(Me.txtDirInputBase.Text).ToUpper
+        strOutputDir = Path.GetFullPath(Me.txtDirOutputBase.Text).ToUpper
+        strInputDir = Path.GetFullPath(Me.txtDirInputBase.Text).ToUpper
 
         ' The trailing separator stops "C:\SRC" from matching a sibling such as "C:\SRC2\". The
         ' shorter path is then searched for inside the longer one. Input "C:\A\" with output
         ' "C:\A\B\" is rejected, and so is the reverse. Paths of equal length fall to the second
         ' test, which catches the same folder typed with and without a final separator.
-        If Not rowOutputDir.EndsWith(Path.DirectorySeparatorChar) Then rowOutputDir = rowOutputDir + Path.DirectorySeparatorChar
-        If Not rowInputDir.EndsWith(Path.DirectorySeparatorChar) Then rowInputDir = rowInputDir + Path.DirectorySeparatorChar
+        If Not strOutputDir.EndsWith(Path.DirectorySeparatorChar) Then strOutputDir = strOutputDir + Path.DirectorySeparatorChar
+        If Not strInputDir.EndsWith(Path.DirectorySeparatorChar) Then strInputDir = strInputDir + Path.DirectorySeparatorChar
 
-        If rowInputDir.Length < rowOutputDir.Length Then
-            If rowOutputDir.Contains(rowInputDir) Then
+        If strInputDir.Length < strOutputDir.Length Then
+            If strOutputDir.Contains(strInputDir) Then
                 MsgBox("出力先ディレクトリを変更してください。" & vbCrLf & vbCrLf & "出力先ディレクトリは、" & _
                 vbCrLf & "変換元ディレクトリとは別の場所を指定してください。", MsgBoxStyle.Exclamation Or MsgBoxStyle.OkOnly, Me.Text)
                 'テキストボックスにフォーカス移動
@@ -778,7 +778,7 @@ Public Class frmToJava
                 Return False
             End If
         Else
-            If rowInputDir.Contains(rowOutputDir) Then
+            If strInputDir.Contains(strOutputDir) Then
                 MsgBox("出力先ディレクトリを変更してください。" & vbCrLf & vbCrLf & "出力先ディレクトリは、" & _
                 vbCrLf & "変換元ディレクトリとは別の場所を指定してください。", MsgBoxStyle.Exclamation Or MsgBoxStyle.OkOnly, Me.Text)
                 'テキストボックスにフォーカス移動
@@ -851,10 +851,9 @@ Public Class frmToJava
     Private Sub btnInfo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnInfo.Click
         Try
             Dim frm As frmRegistInfo
-            Dim rowResult As DialogResult
 
             frm = New frmRegistInfo()
-            rowResult = frm.ShowDialog()
+            frm.ShowDialog()
             frm.Dispose()
             frm = Nothing
         Catch ex As Exception
