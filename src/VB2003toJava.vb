@@ -999,18 +999,16 @@ Friend Class VB2003toJava
     ''' </summary>
     Private Function mkStrAcForm1(ByVal dr As DataRow) As String
         Dim retStr As String
-        Dim tempStr As String
 
         retStr = ""
 
-        tempStr = OutputAcFormHistroyString
         ' A converted name already in the list means an earlier row wrote this field, so no second
         ' declaration is made.
-        If tempStr.IndexOf("|" & ValStr(dr("Ctrl" + "NaAF")) & "|") <> -1 Then
+        If OutputAcFormHistroyString.IndexOf("|" & ValStr(dr("CtrlNaAF")) & "|") <> -1 Then
             Return ""
         End If
 
-        Select Case ValStr(dr("Ctrl" + "TyAF"))
+        Select Case ValStr(dr("CtrlTyAF"))
                 'VB	MCC
                 'Button	:forms.button
                 'ComboBox	:select
@@ -1025,8 +1023,8 @@ Friend Class VB2003toJava
             Case "TextBox", "Password", "Hidden", "ComboBox", "CheckBox", "RadioButton",
                     "Label", "Button", "Label2"
                 'フィールド作成
-                retStr = retStr & "    private String " & dr("Ctrl" + "NaAF") & ";" & vbTab & vbTab & "// " & dr("Ctrl" + "Name") & vbCrLf
-                OutputAcFormHistroyString = OutputAcFormHistroyString & dr("Ctrl" + "NaAF") & "|"
+                retStr = retStr & "    private String " & dr("CtrlNaAF") & ";" & vbTab & vbTab & "// " & dr("CtrlName") & vbCrLf
+                OutputAcFormHistroyString = OutputAcFormHistroyString & dr("CtrlNaAF") & "|"
         End Select
 
         Return retStr
@@ -1040,25 +1038,19 @@ Friend Class VB2003toJava
 
         Dim retStr As String
         Dim cpName As String
-        Dim NCLF As String
-        Dim NCUF As String
-        Dim tempStr As String
 
-        NCUF = UCase(Left(ValStr(dr("Ctrl" + "NaAF")), 1))
-        NCLF = ValStr(dr("Ctrl" + "NaAF"))
-        cpName = NCUF & Mid(NCLF, 2)
+        cpName = UCase(Left(ValStr(dr("CtrlNaAF")), 1)) & Mid(ValStr(dr("CtrlNaAF")), 2)
 
         retStr = ""
 
-        tempStr = OutputAcFormHistroyString
         ' Looks for "|name|*|". That text only exists when mkStrAcForm2 ran straight after
         ' mkStrAcForm1 for the same row. Calling them in another order, or interleaving rows,
         ' would attach the marker to the wrong name and repeat or drop accessors.
-        If tempStr.IndexOf("|" & ValStr(dr("Ctrl" + "NaAF")) & "|*|") <> -1 Then
+        If OutputAcFormHistroyString.IndexOf("|" & ValStr(dr("CtrlNaAF")) & "|*|") <> -1 Then
             Return ""
         End If
 
-        Select Case ValStr(dr("Ctrl" + "TyAF"))
+        Select Case ValStr(dr("CtrlTyAF"))
                 'VB	MCC
                 'Button	:forms.button
                 'ComboBox	:select
@@ -1076,14 +1068,14 @@ Friend Class VB2003toJava
                 'getメソッド作成
                 retStr = retStr & "    public String get" & cpName & "() {" & vbCrLf
 
-                retStr = retStr & "        return " & dr("Ctrl" + "NaAF") & ";" & vbCrLf
+                retStr = retStr & "        return " & dr("CtrlNaAF") & ";" & vbCrLf
 
                 retStr = retStr & "    }" & vbCrLf
 
                 'setメソッド作成
-                retStr = retStr & "    public void set" & cpName & "(String " & dr("Ctrl" + "NaAF") & ") {" & vbCrLf
+                retStr = retStr & "    public void set" & cpName & "(String " & dr("CtrlNaAF") & ") {" & vbCrLf
 
-                retStr = retStr & "        this." & dr("Ctrl" + "NaAF") & " = " & dr("Ctrl" + "NaAF") & ";" & vbCrLf
+                retStr = retStr & "        this." & dr("CtrlNaAF") & " = " & dr("CtrlNaAF") & ";" & vbCrLf
 
                 retStr = retStr & "    }" & vbCrLf
                 ' The marker must directly follow the name that mkStrAcForm1 appended for this
@@ -1110,7 +1102,7 @@ Friend Class VB2003toJava
             s7 = s7 & mkStrJspStyleProperty("width", dr("Width").ToString.Trim, "px", "Number")
 
             s4 = s4 & "<" & strStrutsHtmlCustomTag & ":text"
-            s4 = s4 & mkStrJspProperty("property", ValStr(dr("Ctrl" + "NaAF")), "String")
+            s4 = s4 & mkStrJspProperty("property", ValStr(dr("CtrlNaAF")), "String")
             s4 = s4 & mkStrJspProperty("styleClass", ValStr(dr("Style")), "String")
 
             s4 = s4 & mkStrJspProperty("style", s7, "String")
@@ -1133,7 +1125,7 @@ Friend Class VB2003toJava
 
             'タグ追加
             s4 = s4 & "<" & strStrutsHtmlCustomTag & ":text"
-            s4 = s4 & mkStrJspProperty("property", ValStr(dr("Ctrl" + "NaAF")), "String")
+            s4 = s4 & mkStrJspProperty("property", ValStr(dr("CtrlNaAF")), "String")
             ' maxlength is left out when Length is zero, blank or not numeric.
             s4 = s4 & mkStrJspProperty("maxlength", ValNum(dr("Length")), "Number")
             s4 = s4 & mkStrJspProperty("style", s7, "String")
@@ -1144,7 +1136,7 @@ Friend Class VB2003toJava
 
             'タグ追加
             s4 = s4 & "<" & strStrutsHtmlCustomTag & ":password"
-            s4 = s4 & mkStrJspProperty("property", dr("Ctrl" + "NaAF"), "String")
+            s4 = s4 & mkStrJspProperty("property", dr("CtrlNaAF"), "String")
             s4 = s4 & mkStrJspProperty("maxlength", dr("Length"), "Number")
             s4 = s4 & mkStrJspProperty("style", s7, "String")
             'タグ閉じ
@@ -1153,7 +1145,7 @@ Friend Class VB2003toJava
 
             'タグ追加
             s4 = s4 & "<" & strStrutsHtmlCustomTag & ":hidden"
-            s4 = s4 & mkStrJspProperty("property", dr("Ctrl" + "NaAF"), "String")
+            s4 = s4 & mkStrJspProperty("property", dr("CtrlNaAF"), "String")
             'タグ閉じ
             s4 = s4 & " />"
 
@@ -1176,7 +1168,7 @@ Friend Class VB2003toJava
             'タグ追加
             s4 = s4 & "<" & strStrutsHtmlCustomTag & ":button"
             'ボタンの表示部分を設定。
-            s4 = s4 & mkStrJspProperty("property", dr("Ctrl" + "NaAF"), "String")
+            s4 = s4 & mkStrJspProperty("property", dr("CtrlNaAF"), "String")
             s4 = s4 & mkStrJspProperty("style", s7, "String")
             s4 = s4 & mkStrJspProperty("value", dr("Value"), "String")
 
@@ -1191,7 +1183,7 @@ Friend Class VB2003toJava
             s7 = s7 & mkStrJspStyleProperty("width", dr("Width").ToString.Trim, "px", "Number")
 
             s4 = s4 & "<" & strStrutsHtmlCustomTag & ":checkbox"
-            s4 = s4 & mkStrJspProperty("property", dr("Ctrl" + "NaAF"), "String")
+            s4 = s4 & mkStrJspProperty("property", dr("CtrlNaAF"), "String")
 
             s4 = s4 & mkStrJspProperty("styleClass", ValStr(dr("Style")), "String")
 
@@ -1204,7 +1196,7 @@ Friend Class VB2003toJava
             s7 = s7 & mkStrJspStyleProperty("width", dr("Width").ToString.Trim, "px", "Number")
 
             s4 = s4 & "<" & strStrutsHtmlCustomTag & ":radio"
-            s4 = s4 & mkStrJspProperty("property", dr("Ctrl" + "NaAF"), "String")
+            s4 = s4 & mkStrJspProperty("property", dr("CtrlNaAF"), "String")
             s4 = s4 & mkStrJspProperty("styleClass", ValStr(dr("Style")), "String")
             s4 = s4 & mkStrJspProperty("style", s7, "String")
             s4 = s4 & mkStrJspProperty("value", dr("Value"), "String")
@@ -1215,12 +1207,12 @@ Friend Class VB2003toJava
             s7 = s7 & mkStrJspStyleProperty("width", dr("Width").ToString.Trim, "px", "Number")
 
             s4 = s4 & "<" & strStrutsHtmlCustomTag & ":text"
-            s4 = s4 & mkStrJspProperty("property", ValStr(dr("Ctrl" + "NaAF")), "String")
+            s4 = s4 & mkStrJspProperty("property", ValStr(dr("CtrlNaAF")), "String")
             s4 = s4 & mkStrJspProperty("styleClass", ValStr(dr("Style")), "String")
 
             s4 = s4 & mkStrJspProperty("style", s7, "String")
             ' Unknown controls show their converted name as the value, not their text.
-            s4 = s4 & " value=""" & dr("Ctrl" + "NaAF") & """"
+            s4 = s4 & " value=""" & dr("CtrlNaAF") & """"
 
             'タグ閉じ
             s4 = s4 & " readonly=""true"""
