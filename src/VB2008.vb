@@ -1213,11 +1213,11 @@ Class VB2008
                     CType(hsAllControl(strKey), ControlClass).StyleElemAdd("Top", llist(1) & "px")
 
                 ElseIf strName.EndsWith(strKey & ".Font") Then
-                    Dim ff As String = ""
-                    Dim ft As String = ""
-                    Dim ti As String = ""
-                    Dim ife As String = ""
-                    Dim td As String = ""
+                    Dim fontFamily As String = ""
+                    Dim fontWeight As String = ""
+                    Dim fontStyle As String = ""
+                    Dim fontSize As String = ""
+                    Dim textDecoration As String = ""
 
                     ' strValue has already lost its quotes, so item 0 is the bare font name, item
                     ' 1 the size with its "!" Single suffix, item 2 the style and item 3 the unit.
@@ -1229,82 +1229,82 @@ Class VB2008
                         'ｻｲｽﾞ
                         If objList(3).ToString.Contains("System.Drawing.GraphicsUnit.Display") Then
                             ' Display and Pixel both map to px.
-                            ife = objList(1).ToString.Replace("!", "") & "px"
+                            fontSize = objList(1).ToString.Replace("!", "") & "px"
 
                         ElseIf objList(3).ToString.Contains("System.Drawing.GraphicsUnit.Document") Then
                             ' One document unit is 1/300 inch. The text is converted to Decimal,
                             ' so 600 gives "2in" and 26.25 gives "0.0875in".
-                            ife = (CType(objList(1).ToString.Replace("!", ""), Decimal) / 300).ToString & "in"
+                            fontSize = (CType(objList(1).ToString.Replace("!", ""), Decimal) / 300).ToString & "in"
 
                         ElseIf objList(3).ToString.Contains("System.Drawing.GraphicsUnit.Inch") Then
-                            ife = objList(1).ToString.Replace("!", "") & "in"
+                            fontSize = objList(1).ToString.Replace("!", "") & "in"
 
                         ElseIf objList(3).ToString.Contains("System.Drawing.GraphicsUnit.Millimeter") Then
-                            ife = objList(1).ToString.Replace("!", "") & "mm"
+                            fontSize = objList(1).ToString.Replace("!", "") & "mm"
 
                         ElseIf objList(3).ToString.Contains("System.Drawing.GraphicsUnit.Pixel") Then
-                            ife = objList(1).ToString.Replace("!", "") & "px"
+                            fontSize = objList(1).ToString.Replace("!", "") & "px"
 
                         ElseIf objList(3).ToString.Contains("System.Drawing.GraphicsUnit.Point") Then
-                            ife = objList(1).ToString.Replace("!", "") & "pt"
+                            fontSize = objList(1).ToString.Replace("!", "") & "pt"
 
                         ElseIf objList(3).ToString.Contains("System.Drawing.GraphicsUnit.World") Then
                             ' World units and any unknown unit give a number with no unit.
-                            ife = objList(1).ToString.Replace("!", "")
+                            fontSize = objList(1).ToString.Replace("!", "")
 
                         Else
-                            ife = objList(1).ToString.Replace("!", "")
+                            fontSize = objList(1).ToString.Replace("!", "")
                         End If
                     End If
 
                     If objList.Count > 2 Then
                         'Font設定
                         If objList(2).ToString.Contains("System.Drawing.FontStyle.Bold") Then
-                            ft = "Bold"
+                            fontWeight = "Bold"
                         ElseIf objList(2).ToString.Contains("System.Drawing.FontStyle.Regular") Then
-                            ft = "Normal"
+                            fontWeight = "Normal"
                         End If
 
                         If objList(2).ToString.Contains("System.Drawing.FontStyle.Italic") Then
-                            ti = "Italic"
+                            fontStyle = "Italic"
                         End If
 
                         If objList(2).ToString.Contains("System.Drawing.FontStyle.Strikeout") Then
                             ' Values are joined with a space, as CSS lists several text-decoration
                             ' values.
-                            If (td.Length > 0) Then
-                                td &= " "
+                            If (textDecoration.Length > 0) Then
+                                textDecoration &= " "
                             End If
-                            td &= "Line-Through"
+                            textDecoration &= "Line-Through"
                         End If
 
                         If objList(2).ToString.Contains("System.Drawing.FontStyle.Underline") Then
-                            If (td.Length > 0) Then
-                                td &= " "
+                            If (textDecoration.Length > 0) Then
+                                textDecoration &= " "
                             End If
-                            td &= "Underline"
+                            textDecoration &= "Underline"
                         End If
                     End If
 
                     If objList.Count > 0 Then
                         'Font名
-                        ff = objList(0).ToString
+                        fontFamily = objList(0).ToString
                     End If
 
-                    If ff <> "" Then
-                        CType(hsAllControl(strKey), ControlClass).StyleElemAdd("Font-Family", ff)
+                    If fontFamily <> "" Then
+                        CType(hsAllControl(strKey), ControlClass).StyleElemAdd("Font-Family", fontFamily)
                     End If
-                    If ft <> "" Then
-                        CType(hsAllControl(strKey), ControlClass).StyleElemAdd("Font-Weight", ft)
+                    If fontWeight <> "" Then
+                        CType(hsAllControl(strKey), ControlClass).StyleElemAdd("Font-Weight", fontWeight)
                     End If
-                    If ti <> "" Then
-                        CType(hsAllControl(strKey), ControlClass).StyleElemAdd("Font-Style", ti)
+                    If fontStyle <> "" Then
+                        CType(hsAllControl(strKey), ControlClass).StyleElemAdd("Font-Style", fontStyle)
                     End If
-                    If ife <> "" Then
-                        CType(hsAllControl(strKey), ControlClass).StyleElemAdd("Font-Size", ife)
+                    If fontSize <> "" Then
+                        CType(hsAllControl(strKey), ControlClass).StyleElemAdd("Font-Size", fontSize)
                     End If
-                    If td <> "" Then
-                        CType(hsAllControl(strKey), ControlClass).StyleElemAdd("Text-Decoration", td)
+                    If textDecoration <> "" Then
+                        CType(hsAllControl(strKey), ControlClass).StyleElemAdd("Text-Decoration", textDecoration)
                     End If
 
                 ElseIf strName.EndsWith(strKey & ".BackColor") Then
@@ -1529,88 +1529,88 @@ Class VB2008
                         CType(hsAllControl("@Div"), ControlClass).StyleElemAdd("Color", str)      '文字色はColor
                     End If
                 ElseIf strName.EndsWith("Me.Font") Then
-                    Dim ff As String = ""
-                    Dim ft As String = ""
-                    Dim ti As String = ""
-                    Dim ife As String = ""
-                    Dim td As String = ""
+                    Dim fontFamily As String = ""
+                    Dim fontWeight As String = ""
+                    Dim fontStyle As String = ""
+                    Dim fontSize As String = ""
+                    Dim textDecoration As String = ""
 
                     Dim objList As ArrayList = GetArguments(strValue)
 
                     If objList.Count > 3 Then
                         'ｻｲｽﾞ
                         If objList(3).ToString.Contains("System.Drawing.GraphicsUnit.Display") Then
-                            ife = objList(1).ToString.Replace("!", "") & "px"
+                            fontSize = objList(1).ToString.Replace("!", "") & "px"
 
                         ElseIf objList(3).ToString.Contains("System.Drawing.GraphicsUnit.Document") Then
-                            ife = (CType(objList(1).ToString.Replace("!", ""), Decimal) / 300).ToString & "in"
+                            fontSize = (CType(objList(1).ToString.Replace("!", ""), Decimal) / 300).ToString & "in"
 
                         ElseIf objList(3).ToString.Contains("System.Drawing.GraphicsUnit.Inch") Then
-                            ife = objList(1).ToString.Replace("!", "") & "in"
+                            fontSize = objList(1).ToString.Replace("!", "") & "in"
 
                         ElseIf objList(3).ToString.Contains("System.Drawing.GraphicsUnit.Millimeter") Then
-                            ife = objList(1).ToString.Replace("!", "") & "mm"
+                            fontSize = objList(1).ToString.Replace("!", "") & "mm"
 
                         ElseIf objList(3).ToString.Contains("System.Drawing.GraphicsUnit.Pixel") Then
-                            ife = objList(1).ToString.Replace("!", "") & "px"
+                            fontSize = objList(1).ToString.Replace("!", "") & "px"
 
                         ElseIf objList(3).ToString.Contains("System.Drawing.GraphicsUnit.Point") Then
-                            ife = objList(1).ToString.Replace("!", "") & "pt"
+                            fontSize = objList(1).ToString.Replace("!", "") & "pt"
 
                         ElseIf objList(3).ToString.Contains("System.Drawing.GraphicsUnit.World") Then
-                            ife = objList(1).ToString.Replace("!", "")
+                            fontSize = objList(1).ToString.Replace("!", "")
 
                         Else
-                            ife = objList(1).ToString.Replace("!", "")
+                            fontSize = objList(1).ToString.Replace("!", "")
                         End If
                     End If
 
                     If objList.Count > 2 Then
                         'Font設定
                         If objList(2).ToString.Contains("System.Drawing.FontStyle.Bold") Then
-                            ft = "Bold"
+                            fontWeight = "Bold"
                         ElseIf objList(2).ToString.Contains("System.Drawing.FontStyle.Regular") Then
-                            ft = "Normal"
+                            fontWeight = "Normal"
                         End If
 
                         If objList(2).ToString.Contains("System.Drawing.FontStyle.Italic") Then
-                            ti = "Italic"
+                            fontStyle = "Italic"
                         End If
 
                         If objList(2).ToString.Contains("System.Drawing.FontStyle.Strikeout") Then
-                            If (td.Length > 0) Then
-                                td &= " "
+                            If (textDecoration.Length > 0) Then
+                                textDecoration &= " "
                             End If
-                            td &= "Line-Through"
+                            textDecoration &= "Line-Through"
                         End If
 
                         If objList(2).ToString.Contains("System.Drawing.FontStyle.Underline") Then
-                            If (td.Length > 0) Then
-                                td &= " "
+                            If (textDecoration.Length > 0) Then
+                                textDecoration &= " "
                             End If
-                            td &= "Underline"
+                            textDecoration &= "Underline"
                         End If
                     End If
 
                     If objList.Count > 0 Then
                         'Font名
-                        ff = objList(0).ToString
+                        fontFamily = objList(0).ToString
                     End If
 
-                    If ff <> "" Then
-                        CType(hsAllControl("@Div"), ControlClass).StyleElemAdd("Font-Family", ff)
+                    If fontFamily <> "" Then
+                        CType(hsAllControl("@Div"), ControlClass).StyleElemAdd("Font-Family", fontFamily)
                     End If
-                    If ft <> "" Then
-                        CType(hsAllControl("@Div"), ControlClass).StyleElemAdd("Font-Weight", ft)
+                    If fontWeight <> "" Then
+                        CType(hsAllControl("@Div"), ControlClass).StyleElemAdd("Font-Weight", fontWeight)
                     End If
-                    If ti <> "" Then
-                        CType(hsAllControl("@Div"), ControlClass).StyleElemAdd("Font-Style", ti)
+                    If fontStyle <> "" Then
+                        CType(hsAllControl("@Div"), ControlClass).StyleElemAdd("Font-Style", fontStyle)
                     End If
-                    If ife <> "" Then
-                        CType(hsAllControl("@Div"), ControlClass).StyleElemAdd("Font-Size", ife)
+                    If fontSize <> "" Then
+                        CType(hsAllControl("@Div"), ControlClass).StyleElemAdd("Font-Size", fontSize)
                     End If
-                    If td <> "" Then
-                        CType(hsAllControl("@Div"), ControlClass).StyleElemAdd("Text-Decoration", td)
+                    If textDecoration <> "" Then
+                        CType(hsAllControl("@Div"), ControlClass).StyleElemAdd("Text-Decoration", textDecoration)
                     End If
                 End If
             End If
@@ -1654,90 +1654,90 @@ Class VB2008
                     TargetControl.StyleElemAdd("Left", llist(0) & "px")
                     TargetControl.StyleElemAdd("Top", llist(1) & "px")
                 ElseIf strName.EndsWith(strKey & ".Font") Then
-                    Dim ff As String = ""
-                    Dim ft As String = ""
-                    Dim ti As String = ""
-                    Dim ife As String = ""
-                    Dim td As String = ""
+                    Dim fontFamily As String = ""
+                    Dim fontWeight As String = ""
+                    Dim fontStyle As String = ""
+                    Dim fontSize As String = ""
+                    Dim textDecoration As String = ""
 
                     Dim objList As ArrayList = GetArguments(strValue)
 
                     If objList.Count > 3 Then
                         'ｻｲｽﾞ
                         If objList(3).ToString.Contains("System.Drawing.GraphicsUnit.Display") Then
-                            ife = objList(1).ToString.Replace("!", "") & "px"
+                            fontSize = objList(1).ToString.Replace("!", "") & "px"
 
                         ElseIf objList(3).ToString.Contains("System.Drawing.GraphicsUnit.Document") Then
-                            ife = (CType(objList(1).ToString.Replace("!", ""), Decimal) / 300).ToString & "in"
+                            fontSize = (CType(objList(1).ToString.Replace("!", ""), Decimal) / 300).ToString & "in"
 
                         ElseIf objList(3).ToString.Contains("System.Drawing.GraphicsUnit.Inch") Then
-                            ife = objList(1).ToString.Replace("!", "") & "in"
+                            fontSize = objList(1).ToString.Replace("!", "") & "in"
 
                         ElseIf objList(3).ToString.Contains("System.Drawing.GraphicsUnit.Millimeter") Then
-                            ife = objList(1).ToString.Replace("!", "") & "mm"
+                            fontSize = objList(1).ToString.Replace("!", "") & "mm"
 
                         ElseIf objList(3).ToString.Contains("System.Drawing.GraphicsUnit.Pixel") Then
-                            ife = objList(1).ToString.Replace("!", "") & "px"
+                            fontSize = objList(1).ToString.Replace("!", "") & "px"
 
                         ElseIf objList(3).ToString.Contains("System.Drawing.GraphicsUnit.Point") Then
-                            ife = objList(1).ToString.Replace("!", "") & "pt"
+                            fontSize = objList(1).ToString.Replace("!", "") & "pt"
 
                         ElseIf objList(3).ToString.Contains("System.Drawing.GraphicsUnit.World") Then
-                            ife = objList(1).ToString.Replace("!", "")
+                            fontSize = objList(1).ToString.Replace("!", "")
 
                         Else
-                            ife = objList(1).ToString.Replace("!", "")
+                            fontSize = objList(1).ToString.Replace("!", "")
                         End If
                     End If
 
                     If objList.Count > 2 Then
                         'Font設定
                         If objList(2).ToString.Contains("System.Drawing.FontStyle.Bold") Then
-                            ft = "Bold"
+                            fontWeight = "Bold"
                         ElseIf objList(2).ToString.Contains("System.Drawing.FontStyle.Regular") Then
-                            ft = "Normal"
+                            fontWeight = "Normal"
                         End If
 
                         If objList(2).ToString.Contains("System.Drawing.FontStyle.Italic") Then
-                            ti = "Italic"
+                            fontStyle = "Italic"
                         End If
 
                         If objList(2).ToString.Contains("System.Drawing.FontStyle.Strikeout") Then
-                            If (td.Length > 0) Then
-                                td &= " "
+                            If (textDecoration.Length > 0) Then
+                                textDecoration &= " "
                             End If
-                            td &= "Line-Through"
+                            textDecoration &= "Line-Through"
                         End If
 
                         If objList(2).ToString.Contains("System.Drawing.FontStyle.Underline") Then
-                            If (td.Length > 0) Then
-                                td &= " "
+                            If (textDecoration.Length > 0) Then
+                                textDecoration &= " "
                             End If
-                            td &= "Underline"
+                            textDecoration &= "Underline"
                         End If
                     End If
 
                     If objList.Count > 0 Then
                         'Font名
-                        ff = objList(0).ToString
+                        fontFamily = objList(0).ToString
                     End If
 
                     ' HeaderStyle nodes take no font settings.
                     If (TargetControl._SaveControl <> ControlClass.SaveControl.aspHeaderStyle) Then
-                        If ff <> "" Then
-                            TargetControl.StyleElemAdd("Font-Family", ff)
+                        If fontFamily <> "" Then
+                            TargetControl.StyleElemAdd("Font-Family", fontFamily)
                         End If
-                        If ft <> "" Then
-                            TargetControl.StyleElemAdd("Font-Weight", ft)
+                        If fontWeight <> "" Then
+                            TargetControl.StyleElemAdd("Font-Weight", fontWeight)
                         End If
-                        If ti <> "" Then
-                            TargetControl.StyleElemAdd("Font-Style", ti)
+                        If fontStyle <> "" Then
+                            TargetControl.StyleElemAdd("Font-Style", fontStyle)
                         End If
-                        If ife <> "" Then
-                            TargetControl.StyleElemAdd("Font-Size", ife)
+                        If fontSize <> "" Then
+                            TargetControl.StyleElemAdd("Font-Size", fontSize)
                         End If
-                        If td <> "" Then
-                            TargetControl.StyleElemAdd("Text-Decoration", td)
+                        If textDecoration <> "" Then
+                            TargetControl.StyleElemAdd("Text-Decoration", textDecoration)
                         End If
                     End If
 
@@ -1822,88 +1822,88 @@ Class VB2008
                     End If
 
                 ElseIf strName.EndsWith("Me.Font") Then
-                    Dim ff As String = ""
-                    Dim ft As String = ""
-                    Dim ti As String = ""
-                    Dim ife As String = ""
-                    Dim td As String = ""
+                    Dim fontFamily As String = ""
+                    Dim fontWeight As String = ""
+                    Dim fontStyle As String = ""
+                    Dim fontSize As String = ""
+                    Dim textDecoration As String = ""
 
                     Dim objList As ArrayList = GetArguments(strValue)
 
                     If objList.Count > 3 Then
                         'ｻｲｽﾞ
                         If objList(3).ToString.Contains("System.Drawing.GraphicsUnit.Display") Then
-                            ife = objList(1).ToString.Replace("!", "") & "px"
+                            fontSize = objList(1).ToString.Replace("!", "") & "px"
 
                         ElseIf objList(3).ToString.Contains("System.Drawing.GraphicsUnit.Document") Then
-                            ife = (CType(objList(1).ToString.Replace("!", ""), Decimal) / 300).ToString & "in"
+                            fontSize = (CType(objList(1).ToString.Replace("!", ""), Decimal) / 300).ToString & "in"
 
                         ElseIf objList(3).ToString.Contains("System.Drawing.GraphicsUnit.Inch") Then
-                            ife = objList(1).ToString.Replace("!", "") & "in"
+                            fontSize = objList(1).ToString.Replace("!", "") & "in"
 
                         ElseIf objList(3).ToString.Contains("System.Drawing.GraphicsUnit.Millimeter") Then
-                            ife = objList(1).ToString.Replace("!", "") & "mm"
+                            fontSize = objList(1).ToString.Replace("!", "") & "mm"
 
                         ElseIf objList(3).ToString.Contains("System.Drawing.GraphicsUnit.Pixel") Then
-                            ife = objList(1).ToString.Replace("!", "") & "px"
+                            fontSize = objList(1).ToString.Replace("!", "") & "px"
 
                         ElseIf objList(3).ToString.Contains("System.Drawing.GraphicsUnit.Point") Then
-                            ife = objList(1).ToString.Replace("!", "") & "pt"
+                            fontSize = objList(1).ToString.Replace("!", "") & "pt"
 
                         ElseIf objList(3).ToString.Contains("System.Drawing.GraphicsUnit.World") Then
-                            ife = objList(1).ToString.Replace("!", "")
+                            fontSize = objList(1).ToString.Replace("!", "")
 
                         Else
-                            ife = objList(1).ToString.Replace("!", "")
+                            fontSize = objList(1).ToString.Replace("!", "")
                         End If
                     End If
 
                     If objList.Count > 2 Then
                         'Font設定
                         If objList(2).ToString.Contains("System.Drawing.FontStyle.Bold") Then
-                            ft = "Bold"
+                            fontWeight = "Bold"
                         ElseIf objList(2).ToString.Contains("System.Drawing.FontStyle.Regular") Then
-                            ft = "Normal"
+                            fontWeight = "Normal"
                         End If
 
                         If objList(2).ToString.Contains("System.Drawing.FontStyle.Italic") Then
-                            ti = "Italic"
+                            fontStyle = "Italic"
                         End If
 
                         If objList(2).ToString.Contains("System.Drawing.FontStyle.Strikeout") Then
-                            If (td.Length > 0) Then
-                                td &= " "
+                            If (textDecoration.Length > 0) Then
+                                textDecoration &= " "
                             End If
-                            td &= "Line-Through"
+                            textDecoration &= "Line-Through"
                         End If
 
                         If objList(2).ToString.Contains("System.Drawing.FontStyle.Underline") Then
-                            If (td.Length > 0) Then
-                                td &= " "
+                            If (textDecoration.Length > 0) Then
+                                textDecoration &= " "
                             End If
-                            td &= "Underline"
+                            textDecoration &= "Underline"
                         End If
                     End If
 
                     If objList.Count > 0 Then
                         'Font名
-                        ff = objList(0).ToString
+                        fontFamily = objList(0).ToString
                     End If
 
-                    If ff <> "" Then
-                        CType(hsAllControl("@Div"), ControlClass).StyleElemAdd("Font-Family", ff)
+                    If fontFamily <> "" Then
+                        CType(hsAllControl("@Div"), ControlClass).StyleElemAdd("Font-Family", fontFamily)
                     End If
-                    If ft <> "" Then
-                        CType(hsAllControl("@Div"), ControlClass).StyleElemAdd("Font-Weight", ft)
+                    If fontWeight <> "" Then
+                        CType(hsAllControl("@Div"), ControlClass).StyleElemAdd("Font-Weight", fontWeight)
                     End If
-                    If ti <> "" Then
-                        CType(hsAllControl("@Div"), ControlClass).StyleElemAdd("Font-Style", ti)
+                    If fontStyle <> "" Then
+                        CType(hsAllControl("@Div"), ControlClass).StyleElemAdd("Font-Style", fontStyle)
                     End If
-                    If ife <> "" Then
-                        CType(hsAllControl("@Div"), ControlClass).StyleElemAdd("Font-Size", ife)
+                    If fontSize <> "" Then
+                        CType(hsAllControl("@Div"), ControlClass).StyleElemAdd("Font-Size", fontSize)
                     End If
-                    If td <> "" Then
-                        CType(hsAllControl("@Div"), ControlClass).StyleElemAdd("Text-Decoration", td)
+                    If textDecoration <> "" Then
+                        CType(hsAllControl("@Div"), ControlClass).StyleElemAdd("Text-Decoration", textDecoration)
                     End If
                 End If
             End If
