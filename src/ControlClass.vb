@@ -4,10 +4,6 @@
 ''' the closing tag.
 ''' </summary>
 Friend Class ControlClass
-    ''' <summary>
-    ''' Holds no part of the output. CreateMarkUp builds a fresh string on every call.
-    ''' </summary>
-    Dim MarkUp As String
     Friend _SaveControl As SaveControl
     Private AttributeElems As New ArrayList
     Private StyleElems As New ArrayList
@@ -156,13 +152,9 @@ Friend Class ControlClass
     ''' so calling it again after changes gives fresh markup.
     ''' </summary>
     Public Function CreateMarkUp() As String
-        Dim spanclassstr As String = ""
-        Dim styleclassstr As String = ""
         Dim tempKV, temKV2 As KeyAndValue
         Dim i As Integer
-        Dim LoopTimes As Integer = 0
         Dim sb As New Text.StringBuilder
-        sb.Append("")
         Select Case _SaveControl
             'html
             Case SaveControl.htmlForm
@@ -219,10 +211,9 @@ Friend Class ControlClass
         End Select
         ' Each attribute renders as key="value" with a leading space, so the result reads like
         ' <asp:Label ID="x" Text="y".
-        For i = LoopTimes To AttributeElems.Count - 1
+        For i = 0 To AttributeElems.Count - 1
             tempKV = AttributeElems.Item(i)
             sb.Append(" " & tempKV.key & "=""" & tempKV.value & """")
-            If spanclassstr <> "" Then spanclassstr &= " "
         Next
 
         ' The style attribute is opened only when styles exist. A node with no styles gets no
@@ -232,10 +223,9 @@ Friend Class ControlClass
         End If
 
 
-        For i = LoopTimes To StyleElems.Count - 1
+        For i = 0 To StyleElems.Count - 1
             temKV2 = StyleElems.Item(i)
             sb.Append(temKV2.key & ":" & temKV2.value & ";")
-            If styleclassstr <> "" Then styleclassstr &= " "
         Next
 
         ' Closes the quote opened above. It uses the same test, so the quotes always pair up.
@@ -463,7 +453,7 @@ Friend Class ControlClass
 
         ' Inner text comes before any child markup. A node that has both renders its text first.
         sb.Append(Me.innerText)
-        For i = LoopTimes To SubCtrlElems.Count - 1
+        For i = 0 To SubCtrlElems.Count - 1
             ' value is typed Object, so CreateMarkUp is bound at run time. This only works because
             ' SubCtrlElemAdd stores ControlClass instances here.
             sb.Append(CType(SubCtrlElems.Item(i), KeyAndValue).value.CreateMarkUp)
