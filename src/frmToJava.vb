@@ -405,7 +405,7 @@ Public Class frmToJava
 
             If chkExcelIn.Checked And strFileName.ToUpper.EndsWith(".XLS") Then
                 objConvert = New VB2003toJava
-                Common.strStrutsHtmlCustomTag = "html-tec"
+                Common.strStrutsHtmlCustomTag = Common.HTMLCUSTAG_TEC
 
             ElseIf frmMain.rbSrcVB2008.Checked Then
                 If strFileName.ToUpper.EndsWith(".DESIGNER.VB") Then
@@ -451,7 +451,7 @@ Public Class frmToJava
                     objConvert = New VB2003toJava
                     ' The tag prefix lives in Common and is shared, so each branch sets it for
                     ' every file. The Excel input branch uses "html-tec" instead.
-                    Common.strStrutsHtmlCustomTag = "html"
+                    Common.strStrutsHtmlCustomTag = Common.HTMLCUSTAG_NORMAL
                 Else
                     Return True
                 End If
@@ -460,7 +460,7 @@ Public Class frmToJava
                 If strFileName.ToUpper.EndsWith(".DESIGNER.VB") Then
                     strFileNameNoExtension = strFileName.Substring(0, strFileName.Length - 12)
                     objConvert = New VB2008toJava
-                    Common.strStrutsHtmlCustomTag = "html"
+                    Common.strStrutsHtmlCustomTag = Common.HTMLCUSTAG_NORMAL
                 Else
                     Return True
                 End If
@@ -469,7 +469,7 @@ Public Class frmToJava
                 If strFileName.ToUpper.EndsWith(".DESIGNER.VB") Then
                     strFileNameNoExtension = strFileName.Substring(0, strFileName.Length - 12)
                     objConvert = New VB2005toJava
-                    Common.strStrutsHtmlCustomTag = "html"
+                    Common.strStrutsHtmlCustomTag = Common.HTMLCUSTAG_NORMAL
                 Else
                     Return True
                 End If
@@ -478,7 +478,7 @@ Public Class frmToJava
                 If strFileName.ToUpper.EndsWith(".FRM") Then
                     strFileNameNoExtension = strFileName.Substring(0, strFileName.Length - 4)
                     objConvert = New VB6toJava
-                    Common.strStrutsHtmlCustomTag = "html"
+                    Common.strStrutsHtmlCustomTag = Common.HTMLCUSTAG_NORMAL
                 Else
                     Return True
                 End If

@@ -198,7 +198,7 @@ Public Class frmToJava_old
             ' source-type option is chosen.
             If chkExcelIn.Checked = True And Filename.ToUpper.EndsWith(".XLS") Then
                 objConvert = New VB2003toJava
-                strStrutsHtmlCustomTag = "html-tec"
+                strStrutsHtmlCustomTag = HTMLCUSTAG_TEC
             Else
                 If frmMain.rbSrcVB2008.Checked Then
                     If Filename.ToUpper.EndsWith(".DESIGNER.VB") Then
@@ -238,7 +238,7 @@ Public Class frmToJava_old
                     If Filename.ToUpper.EndsWith(".VB") Then
                         VB2005codeName = Filename.Substring(0, Filename.Length - 3)
                         objConvert = New VB2003toJava
-                        strStrutsHtmlCustomTag = "html"
+                        strStrutsHtmlCustomTag = HTMLCUSTAG_NORMAL
                     Else
                         Return True
                     End If
