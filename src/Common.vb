@@ -35,12 +35,9 @@ Module Common
         Dim utf8ch As Integer
         Dim ascii As Integer
         Dim sjis As Integer
-        Dim jis As Integer
-        Dim jisx201 As Integer
         Dim eucjp As Integer
         Dim utf8 As Integer
         Dim num As Integer
-        Dim ret As System.Text.Encoding
 
         num = byts.Length
 

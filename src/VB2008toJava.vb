@@ -35,7 +35,6 @@ Class VB2008toJava
         Dim sw As System.IO.StreamWriter : sw = Nothing     '出力ファイル
         Dim drAll As DataTable        'ファイルの全ての行を取得するためのデータテーブル
         Dim drDef As DataTable        'Defineエリアを格納するためのデータテーブル
-        Dim drExNm As DataTable        'Defineエリアを格納するためのデータテーブル
         Dim drAppend As DataTable        'Appendエリアを格納するためのデータテーブル
         Dim drCustom As DataTable        'Appendエリアを格納するためのデータテーブル
         Dim oArgList(,) As Object  '引数リスト
@@ -43,8 +42,6 @@ Class VB2008toJava
         Dim dtWork2 As DataTable
         Dim dtTemp As DataView
         Dim i As Integer
-        Dim PosX2MaxNum As Integer
-        Dim PosY2MaxNum As Integer
         Dim strData As String
         Dim dr As DataRow
         Dim drTmp As DataRow
@@ -519,7 +516,6 @@ Class VB2008toJava
             Dim dr As DataRow
             Dim lst As String()
             Dim strBaseName As String
-            Dim lst2 As String()
             Dim lst3 As String()
             Dim strPos As String
             Dim i As Integer
@@ -619,7 +615,6 @@ Class VB2008toJava
 
         Dim strOutputSrcDir As String           'コード出力先フォルダ
         Dim strPackageName As String            'パッケージ名称
-        Dim strSubID As String                  'サブシステムID
         Dim strClassNameAF As String            'クラス名称（先頭のみ大文字）小文字表示したい場合はlcaseを使用
         Dim strClassNameAF_L As String          '画面-機能ID(小文字)
         Dim strClassNameAF_U As String          '画面-機能ID(大文字)

@@ -989,7 +989,6 @@ Class VB6toJava
     ''' getUserId and setUserId, matching the field mkStrAcForm1 wrote.
     ''' </summary>
     Private Function mkStrAcForm2(ByVal dr As DataRow) As String
-        Dim retStr As String
         Dim wkStr As String
         Dim CtrlName As String
         CtrlName = UCase(Left(Common.ValStr(dr("CtrlNaAF")), 1)) + Mid(Common.ValStr(dr("CtrlNaAF")), 2)
